@@ -13,7 +13,7 @@ Public Class frmLogarConta
     Public varEndPoint As String
 
 
-    Private Sub ApiEnviaWhatsApp(ByVal mensagem As String, ByVal id As String, var_endpoint As String, Optional ByVal instancia As String = "")
+    Public Sub ApiEnviaWhatsApp(ByVal mensagem As String, ByVal id As String, var_endpoint As String, Optional ByVal instancia As String = "")
 
 
         Dim dados_string As String = mensagem
@@ -79,6 +79,7 @@ Public Class frmLogarConta
 
                     SaveSetting("MonitorWhatsApp", "Dados", "cnpj", row("cpfcgc").ToString)
                     SaveSetting("MonitorWhatsApp", "Dados", "cliente", row("cliente").ToString)
+                    SaveSetting("MonitorWhatsApp", "Dados", "api", txtapi.Text)
 
                     frmPrincipal.lblStatusCredeciamento.Text = "Registrado: " + row("cpfcgc").ToString + " (" + Mid(row("cliente").ToString, 1, 45) + ")"
                     frmPrincipal.tmrEnvio.Enabled = True
@@ -129,7 +130,7 @@ Public Class frmLogarConta
         Dim query As String = "SELECT 1"
         Dim resultadoPesquisa As DataTable
 
-        varEndPoint = "http://203.0.113.10/api/"
+        varEndPoint = txtapi.Text
 
         Try
 

@@ -73,5 +73,5 @@ Partial Class frmprincipal
     Friend WithEvents txtDiretorioArquivosEnvio_filiais As System.Windows.Forms.TextBox
     Friend WithEvents Label31 As System.Windows.Forms.Label
     Friend WithEvents btlocalizapasta_filiais_exportar As System.Windows.Forms.Button
-    Friend WithEvents txtDiretorioArquivosImportarPDVControl As System.Windows.Forms.TextBox
+    Friend WithEvents txtDiretorioArquivosImportarSelvaRix As System.Windows.Forms.TextBox
 End Class

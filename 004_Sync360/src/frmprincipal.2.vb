@@ -507,11 +507,11 @@ Partial Public Class frmprincipal
     End Sub
 
     ''' <summary>
-    ''' Sets the PDVControl import folder, not the send folder.
+    ''' Sets the SelvaRix import folder, not the send folder.
     ''' </summary>
     Private Sub btlocalizapasta_filiais_exportar_Click(sender As Object, e As EventArgs) Handles btlocalizapasta_filiais_exportar.Click
         Dim vPasta As New FolderBrowserDialog
-        If vPasta.ShowDialog() = DialogResult.OK Then txtDiretorioArquivosImportarPDVControl.Text = vPasta.SelectedPath
+        If vPasta.ShowDialog() = DialogResult.OK Then txtDiretorioArquivosImportarSelvaRix.Text = vPasta.SelectedPath
     End Sub
 
 End Class

@@ -159,7 +159,7 @@ Partial Public Class frmprincipal
         If teste64_2 Then
         End If
 
-        Dim teste64_3 = WritePrivateProfileString("Dados Loja", "Pasta Sincronizacao importar PDVControl", txtDiretorioArquivosImportarPDVControl.Text,
+        Dim teste64_3 = WritePrivateProfileString("Dados Loja", "Pasta Sincronizacao importar SelvaRix", txtDiretorioArquivosImportarSelvaRix.Text,
                                            Application.StartupPath & "\sync360.ini")
         If teste64_3 Then
         End If

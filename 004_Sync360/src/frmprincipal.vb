@@ -78,7 +78,7 @@ Partial Public Class frmprincipal
     Public varIdLoja As String
     Public varDiretorioArquivos As String
     Public varDiretorioArquivos_filiais As String
-    Public varDiretorioArquivosImportacao_PDVControl As String
+    Public varDiretorioArquivosImportacao_SelvaRix As String
     Private var_sql As String
 
     'Conexao Filias
