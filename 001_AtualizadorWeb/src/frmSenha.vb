@@ -23,7 +23,7 @@ Public Class frmSenha
     Private Function Entrar()
         Dim data As DateTime = DateTime.Now()
         If txtSenha.Text = ("1234" & Format(data, "mm")) Then
-            Me.Hide()
+            Me.Close()
             frmPrincipal.Show()
         Else
             MessageBox.Show("Senha incorreta!", "Senha", MessageBoxButtons.OK, MessageBoxIcon.Information)
