@@ -328,7 +328,7 @@ Public Class frmPrincipal
         Dim ping As New Net.NetworkInformation.Ping()
 
         Try
-            Dim reply As Net.NetworkInformation.PingReply = ping.Send("8.8.8.8") ' Servidor DNS do Google
+            Dim reply As Net.NetworkInformation.PingReply = ping.Send(My.Settings.EnderecoTesteInternet) ' Padrão: servidor DNS do Google
 
             If reply.Status = Net.NetworkInformation.IPStatus.Success Then
                 Return True
@@ -480,7 +480,7 @@ Public Class frmPrincipal
         Try
             'Buscando dados do config
             '
-            configfile = Application.StartupPath + "config.ini"
+            configfile = Application.StartupPath + "\config.ini"
             'Separando cnpj do cliente do config.ini
             cnpj = GetCNPJFromIni(configfile)
             '
@@ -504,7 +504,7 @@ Public Class frmPrincipal
             End If
             'Apaga arquivos salvos
             KillFile(Application.StartupPath + "pcQRCode.jpg")
-            KillFile(Application.StartupPath + "log_transactions_pg.txt")
+            KillFile(Application.StartupPath + "\log_transactions_pg.txt")
 
             Me.WindowState = FormWindowState.Normal
             '
@@ -612,7 +612,7 @@ Public Class frmPrincipal
 
     Private Sub bgVerificarRetorno_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgVerificarRetorno.DoWork
         '
-        Dim arquivoPath As String = Application.StartupPath + "log_transactions_pg.txt"
+        Dim arquivoPath As String = Application.StartupPath + "\log_transactions_pg.txt"
 
         If File.Exists(arquivoPath) Then
 
@@ -846,7 +846,7 @@ Public Class frmPrincipal
                 Dim valorColunaId As String = row("id").ToString()
                 '
                 ' Verificar se o arquivo existe
-                Dim caminhoArquivo As String = Application.StartupPath + "log_transactions_pg.txt"
+                Dim caminhoArquivo As String = Application.StartupPath + "\log_transactions_pg.txt"
 
                 ' Interrompe loop
                 pausa_executa_funcoes = True
