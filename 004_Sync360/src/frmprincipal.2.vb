@@ -51,7 +51,7 @@ Partial Public Class frmprincipal
     ''' Eleven digits get the CPF mask and fourteen get the CNPJ mask. For example, "12345678901"
     ''' becomes "123.456.789-01". Other lengths are left untouched.
     ''' </summary>
-    Private Sub txtcnpj_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtcnpj_LostFocus(sender As Object, e As EventArgs) Handles txtcnpj.LostFocus
         ' Aplica a formatação ao perder o foco
         ' Obtém o texto do CNPJ
         Dim cnpj As String = txtcnpj.Text
@@ -119,7 +119,7 @@ Partial Public Class frmprincipal
 
     ''' <summary>
     ''' The steps run in order: the import icon, then branch files only if any exist, then the
-    ''' waiting icon, then the pending-update query. The flag is cleared only after all of them
+    ''' sales files, then the waiting icon, then the pending-update query. The flag is cleared only after all of them
     ''' finish.
     ''' </summary>
     Private Sub bgw_sync_DoWork(sender As Object, e As DoWorkEventArgs) Handles bgw_sync.DoWork
@@ -141,6 +141,8 @@ Partial Public Class frmprincipal
         Catch ex As Exception
             GravarErro("Erro ao ler arquivo 2: " & ex.Message)
         End Try
+        Call LerTXTMensagem_ItensVendidos(varDiretorioArquivos)
+        Call LerTXTMensagem_Totalizadores(varDiretorioArquivos)
         Task.Delay(1000).Wait()
         UpdateTrayIcon(4) ' Índice do ícone de aguardando próxima sincronização
         ' The CNPJ is reduced to digits and the terminal is escaped. At most 50 rows not yet
@@ -503,7 +505,7 @@ Partial Public Class frmprincipal
 
     Private Sub btlocalizapasta_filiais_Click(sender As Object, e As EventArgs) Handles btlocalizapasta_filiais.Click
         Dim vPasta As New FolderBrowserDialog
-        If vPasta.ShowDialog() = DialogResult.OK Then txtDiretorioArquivosEnvio.Text = vPasta.SelectedPath
+        If vPasta.ShowDialog() = DialogResult.OK Then txtDiretorioArquivosEnvio_filiais.Text = vPasta.SelectedPath
     End Sub
 
     ''' <summary>

@@ -126,7 +126,7 @@ Partial Public Class frmprincipal
                         ' The delete is started without being awaited, so the loop moves on before
                         ' it finishes. Single quotes in the ID are doubled to keep the SQL literal
                         ' intact.
-                        AlterarStatusMensagem("DELETE FROM `sincronizacao_filiais_selvarix` WHERE `id`='" & id.Replace("'", "''") & "'")
+                        AlterarStatusMensagem("DELETE FROM `sincronizacao_filiais_pdvcontrol` WHERE `id`='" & id.Replace("'", "''") & "'")
                     Next
 
                 End Using
