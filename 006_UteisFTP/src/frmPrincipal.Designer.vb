@@ -63,7 +63,7 @@ Partial Class frmPrincipal
         Me.cmdBaixar.Name = "cmdBaixar"
         Me.cmdBaixar.Size = New System.Drawing.Size(93, 28)
         Me.cmdBaixar.TabIndex = 11
-        Me.cmdBaixar.Text = "Download"
+        Me.cmdBaixar.Text = "Copiar Arquivo"
         Me.cmdBaixar.UseVisualStyleBackColor = True
         '
         'cmdSair
