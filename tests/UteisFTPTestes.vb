@@ -1,0 +1,79 @@
+Imports UteisFTP.My
+
+Public Class UteisFTPTestes
+
+    Shared Sub New()
+        ArquivoNoServidor("Web/XD_Uteis/Uteis/teamviewer.exe", "acesso remoto")
+        ArquivoNoServidor("Web/XD_Uteis/Uteis/grande.iso", "iso", 1024L * 1024 * 1024)
+    End Sub
+
+    ' The program starts at frmSenha; the right password opens frmPrincipal, whose Load lists the Uteis folder.
+    Private Shared Sub Abrir()
+        If Not Valor(Function() MyProject.Forms.frmPrincipal.Visible) Then
+            Executar(Sub()
+                         MyProject.Forms.frmSenha.Show()
+                         MyProject.Forms.frmSenha.txtSenha.Text = "1234" & Format(Now, "MM")
+                         MyProject.Forms.frmSenha.cmdEntrar.PerformClick()
+                     End Sub)
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub U1_SenhaErradaAvisaECertaAbreALista()
+        LimparMensagens()
+        Executar(Sub()
+                     MyProject.Forms.frmSenha.Show()
+                     MyProject.Forms.frmSenha.txtSenha.Text = "1234" & Format(Now.AddMonths(1), "MM")
+                     MyProject.Forms.frmSenha.cmdEntrar.PerformClick()
+                 End Sub)
+        Assert.Contains("Senha incorreta!", Mensagens())
+        Assert.Equal("", Valor(Function() MyProject.Forms.frmSenha.txtSenha.Text))
+        Assert.True(Valor(Function() MyProject.Forms.frmSenha.Visible))
+
+        Executar(Sub()
+                     MyProject.Forms.frmSenha.txtSenha.Text = "1234" & Format(Now, "MM")
+                     MyProject.Forms.frmSenha.cmdEntrar.PerformClick()
+                 End Sub)
+        Assert.True(Valor(Function() MyProject.Forms.frmPrincipal.Visible AndAlso Not MyProject.Forms.frmSenha.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub U2_AberturaListaAPastaUteis()
+        Abrir()
+        Dim itens = Valor(Function() MyProject.Forms.frmPrincipal.ListBox1.Items.Cast(Of String)().ToList())
+        Assert.Contains("teamviewer.exe", itens)
+        Assert.Contains("grande.iso", itens)
+        Assert.Equal(itens.Count & " Arquivos encontrados", Valor(Function() MyProject.Forms.frmPrincipal.lblCount.Text))
+    End Sub
+
+    <Fact>
+    Public Sub U3_CopiaOSelecionadoCancelaENadaSelecionadoNaoFazNada()
+        Abrir()
+        Dim frm = Valor(Function() MyProject.Forms.frmPrincipal)
+        Dim destino As String = "c:\SelvaRix\Downloads\"
+        If IO.File.Exists(destino & "teamviewer.exe") Then IO.File.Delete(destino & "teamviewer.exe")
+        Executar(Sub()
+                     frm.ListBox1.ClearSelected()
+                     frm.cmdBaixar.PerformClick()
+                 End Sub)
+        Assert.Equal("Copiar Arquivo", Valor(Function() frm.cmdBaixar.Text))
+
+        LimparMensagens()
+        CancelarNoPrimeiroProgresso(frm.lblProgresso, frm.cmdBaixar)
+        Executar(Sub()
+                     frm.ListBox1.SelectedItem = "grande.iso"
+                     frm.cmdBaixar.PerformClick()
+                 End Sub)
+        Assert.True(EsperarMensagem("Download Cancelado!"))
+        Assert.False(IO.File.Exists(destino & "grande.iso"))
+
+        ' Under Mono the Explorer call that ends a download fails (the trailing "\" of its argument is read
+        ' as an escape), so the button keeps its "Cancelar Download" text: only the file is checked here.
+        Executar(Sub()
+                     frm.ListBox1.SelectedItem = "teamviewer.exe"
+                     frm.cmdBaixar.PerformClick()
+                 End Sub)
+        Assert.True(Esperar(Function() IO.File.Exists(destino & "teamviewer.exe") AndAlso IO.File.ReadAllText(destino & "teamviewer.exe") = "acesso remoto"))
+    End Sub
+
+End Class
