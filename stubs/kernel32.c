@@ -50,6 +50,26 @@ static char *chave(char *linha, char **valor)
     return aparar(linha);
 }
 
+/* VB passes a Declare's String arguments by reference, and Mono copies each buffer back as UTF-8 cut
+   at the string's length in characters, which throws inside a character of more than one byte. So a
+   buffer holding such characters keeps, for that copy, only the whole characters that fit (the caller
+   never reads these arguments again). */
+static void devolver(char *texto)
+{
+    size_t caracteres = 0, i, corte = 0;
+    if (!texto)
+        return;
+    for (i = 0; texto[i]; i++)
+        if (((unsigned char)texto[i] & 0xC0) != 0x80)
+            caracteres++;
+    if (caracteres == i)
+        return;
+    for (i = 0; i <= caracteres; i++)
+        if (((unsigned char)texto[i] & 0xC0) != 0x80)
+            corte = i;
+    memset(texto + corte, 0, caracteres - corte + 1);
+}
+
 static int copiar(char *destino, int tamanho, const char *origem)
 {
     int n = (int)strlen(origem);
@@ -83,7 +103,7 @@ int GetPrivateProfileString(const char *app, const char *key, const char *padrao
     return copiar(retorno, tamanho, padrao ? padrao : "");
 }
 
-int WritePrivateProfileString(const char *app, const char *key, const char *texto, const char *arquivo)
+int WritePrivateProfileString(char *app, char *key, char *texto, char *arquivo)
 {
     static char linhas[MAX_LINHAS][LINHA];
     char nome[LINHA], copia[LINHA], *atual, *valor;
@@ -125,5 +145,9 @@ int WritePrivateProfileString(const char *app, const char *key, const char *text
     for (i = 0; i < n; i++)
         fprintf(f, "%s\r\n", linhas[i]);
     fclose(f);
+    devolver(app);
+    devolver(key);
+    devolver(texto);
+    devolver(arquivo);
     return 1;
 }
