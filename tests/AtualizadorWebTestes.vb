@@ -6,7 +6,7 @@ Public Class AtualizadorWebTestes
         ArquivoNoServidor("Web/Arquivos_Uteis/SelvaRix/instalador.exe", "instalador")
         ArquivoNoServidor("Web/Arquivos_Uteis/Automacao_comercial/pdv.zip", "pdv")
         ArquivoNoServidor("Web/Arquivos_Uteis/Automacao_comercial/leia.txt", "leia")
-        ArquivoNoServidor("Web/Arquivos_Uteis/Windows/grande.iso", "iso", 1024L * 1024 * 1024)
+        ArquivoNoServidor("Web/Arquivos_Uteis/Windows/grande.iso", "iso", 100L * 1024 * 1024)
         ArquivoNoServidor("Web/Arquivos_Uteis/Windows/driver.zip", "conteúdo do driver")
     End Sub
 

@@ -4,7 +4,7 @@ Public Class UteisFTPTestes
 
     Shared Sub New()
         ArquivoNoServidor("Web/XD_Uteis/Uteis/teamviewer.exe", "acesso remoto")
-        ArquivoNoServidor("Web/XD_Uteis/Uteis/grande.iso", "iso", 1024L * 1024 * 1024)
+        ArquivoNoServidor("Web/XD_Uteis/Uteis/grande.iso", "iso", 100L * 1024 * 1024)
     End Sub
 
     ' The program starts at frmSenha; the right password opens frmPrincipal, whose Load lists the Uteis folder.
@@ -58,6 +58,18 @@ Public Class UteisFTPTestes
                  End Sub)
         Assert.Equal("Copiar Arquivo", Valor(Function() frm.cmdBaixar.Text))
 
+        Executar(Sub()
+                     frm.ListBox1.SelectedItem = "teamviewer.exe"
+                     frm.cmdBaixar.PerformClick()
+                 End Sub)
+        Assert.True(Esperar(Function() frm.pgProgresso.Value = 100))
+        Assert.Equal("acesso remoto", IO.File.ReadAllText(destino & "teamviewer.exe"))
+
+        ' Under Mono the Explorer call that ends a download fails (the trailing "\" of its argument is read
+        ' as an escape), so the button keeps its "Cancelar Download" text: one click brings it back.
+        Executar(Sub() frm.cmdBaixar.PerformClick())
+        Assert.Equal("Copiar Arquivo", Valor(Function() frm.cmdBaixar.Text))
+
         LimparMensagens()
         CancelarNoPrimeiroProgresso(frm.lblProgresso, frm.cmdBaixar)
         Executar(Sub()
@@ -66,14 +78,6 @@ Public Class UteisFTPTestes
                  End Sub)
         Assert.True(EsperarMensagem("Download Cancelado!"))
         Assert.False(IO.File.Exists(destino & "grande.iso"))
-
-        ' Under Mono the Explorer call that ends a download fails (the trailing "\" of its argument is read
-        ' as an escape), so the button keeps its "Cancelar Download" text: only the file is checked here.
-        Executar(Sub()
-                     frm.ListBox1.SelectedItem = "teamviewer.exe"
-                     frm.cmdBaixar.PerformClick()
-                 End Sub)
-        Assert.True(Esperar(Function() IO.File.Exists(destino & "teamviewer.exe") AndAlso IO.File.ReadAllText(destino & "teamviewer.exe") = "acesso remoto"))
     End Sub
 
 End Class
