@@ -51,6 +51,16 @@ def executar_sql(campos):
         return []
 
 
+def responder(pedido, corpo, situacao=200):
+    """Answers a request with a JSON body."""
+    dados = corpo.encode("utf-8")
+    pedido.send_response(situacao)
+    pedido.send_header("Content-Type", "application/json")
+    pedido.send_header("Content-Length", str(len(dados)))
+    pedido.end_headers()
+    pedido.wfile.write(dados)
+
+
 class Web(http.server.SimpleHTTPRequestHandler):
     """Port 80: GET serves Web/; POST to ...ConsultasGenericasRetornoJson.php is the SQL web service;
     any other POST is the WhatsApp gateway, which saves each message it is sent as one file."""
@@ -58,24 +68,16 @@ class Web(http.server.SimpleHTTPRequestHandler):
     def __init__(self, *args, **kwargs):
         super().__init__(*args, directory=WEB, **kwargs)
 
-    def responder(self, corpo, tipo="application/json"):
-        dados = corpo.encode("utf-8")
-        self.send_response(200)
-        self.send_header("Content-Type", tipo)
-        self.send_header("Content-Length", str(len(dados)))
-        self.end_headers()
-        self.wfile.write(dados)
-
     def do_POST(self):
         corpo = self.rfile.read(int(self.headers.get("Content-Length", 0))).decode("utf-8")
         if self.path.split("?")[0].endswith("ConsultasGenericasRetornoJson.php"):
             campos = {k: v[0] for k, v in urllib.parse.parse_qs(corpo, keep_blank_values=True).items()}
-            self.responder(json.dumps(executar_sql(campos), ensure_ascii=False))
+            responder(self, json.dumps(executar_sql(campos), ensure_ascii=False))
         else:
             nome = datetime.datetime.now().strftime("%Y%m%d%H%M%S%f") + ".txt"
             with open(os.path.join(WHATSAPP, nome), "w", encoding="utf-8") as arquivo:
                 arquivo.write(corpo)
-            self.responder('{"status":"enviado"}')
+            responder(self, '{"status":"enviado"}')
 
 
 class Pix(http.server.BaseHTTPRequestHandler):
@@ -85,15 +87,9 @@ class Pix(http.server.BaseHTTPRequestHandler):
     def do_POST(self):
         self.rfile.read(int(self.headers.get("Content-Length", 0)))
         if self.path.startswith("/api/v3/pix/qrCodes/static"):
-            dados = json.dumps({"id": uuid.uuid4().hex, "encodedImage": PNG_EM_BRANCO}).encode()
-            self.send_response(200)
+            responder(self, json.dumps({"id": uuid.uuid4().hex, "encodedImage": PNG_EM_BRANCO}))
         else:
-            dados = b'{"errors":[]}'
-            self.send_response(404)
-        self.send_header("Content-Type", "application/json")
-        self.send_header("Content-Length", str(len(dados)))
-        self.end_headers()
-        self.wfile.write(dados)
+            responder(self, '{"errors":[]}', 404)
 
 
 class Correio:
