@@ -12,7 +12,7 @@ for host in ftp.selvarix.example selvarix.example webservice.example mysql01.exa
     grep -q "[[:space:]]$host\$" /etc/hosts || echo "127.0.0.1 $host" >> /etc/hosts
 done
 
-if ! mysqladmin ping --silent 2>/dev/null; then
+if ! mysqladmin ping --silent >/dev/null 2>&1; then
     service mariadb start >/dev/null
 fi
 for esquema in "$AQUI"/../00*/*.sql; do
