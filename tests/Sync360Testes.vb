@@ -95,6 +95,17 @@ Public Class Sync360Testes
     End Sub
 
     <Fact>
+    Public Sub S3_LinhaDeFilialMalformadaViraErr()
+        Dim frm = Abrir()
+        Dim exportacao As String = IO.Path.Combine(pasta, "Filiais", "Exporta_Filiais_CNPJ98765432000155_Term03.txt")
+        IO.File.WriteAllText(exportacao, "1,tabmerc-1" & vbCrLf)
+        Executar(Sub() frm.tmrEnvio.Interval = 300)
+
+        Assert.True(Esperar(Function() IO.File.Exists(IO.Path.ChangeExtension(exportacao, ".err")) AndAlso Not IO.File.Exists(exportacao), 60))
+        Executar(Sub() frm.Dispose())
+    End Sub
+
+    <Fact>
     Public Sub S4_EnviaOsArquivosDeVendasAoBancoExterno()
         Dim venda As String = CStr(New Random().Next(100000, 999999))
         Dim frm = Abrir()
