@@ -36,7 +36,7 @@ Public Class AtualizadorWebTestes
         LimparMensagens()
         Entrar("1234" & Format(Now.AddMinutes(1), "mm"))
         Assert.True(EsperarMensagem("Senha incorreta!"))
-        Assert.Equal("", Valor(Function() MyProject.Forms.frmSenha.txtSenha.Text))
+        Assert.True(Esperar(Function() MyProject.Forms.frmSenha.txtSenha.Text = ""))
         Assert.True(Valor(Function() MyProject.Forms.frmSenha.Visible))
 
         Executar(Sub()
@@ -89,7 +89,7 @@ Public Class AtualizadorWebTestes
                  End Sub)
         Assert.True(EsperarMensagem("Download Cancelado!"))
         Assert.False(IO.File.Exists(destino & "grande.iso"))
-        Assert.Equal("Download", Valor(Function() frm.cmdBaixar.Text))
+        Assert.True(Esperar(Function() frm.cmdBaixar.Text = "Download"))
     End Sub
 
 End Class

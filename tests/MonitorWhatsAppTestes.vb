@@ -61,6 +61,7 @@ Public Class MonitorWhatsAppTestes
         Assert.Equal("", GetSetting("MonitorWhatsApp", "Dados", "cnpj"))
         Autorizar(Ativo)
         Assert.True(EsperarMensagem("Cliente Registrado com sucesso!"))
+        Assert.True(Esperar(Function() Not MyProject.Forms.frmLogarConta.Visible))
         Assert.Equal(Ativo & "|Padaria Ativa|" & Api, String.Join("|", GetSetting("MonitorWhatsApp", "Dados", "cnpj"), GetSetting("MonitorWhatsApp", "Dados", "cliente"), GetSetting("MonitorWhatsApp", "Dados", "api")))
         Assert.Equal("Registrado: " & Ativo & " (Padaria Ativa)|True|False", Valor(Function() MyProject.Forms.frmPrincipal.lblStatusCredeciamento.Text & "|" & MyProject.Forms.frmPrincipal.tmrEnvio.Enabled & "|" & MyProject.Forms.frmLogarConta.Visible))
         Limpar()
