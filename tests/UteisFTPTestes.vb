@@ -50,7 +50,8 @@ Public Class UteisFTPTestes
     Public Sub U3_CopiaOSelecionadoCancelaENadaSelecionadoNaoFazNada()
         Abrir()
         Dim frm = Valor(Function() MyProject.Forms.frmPrincipal)
-        Dim destino As String = "c:\SelvaRix\Downloads\"
+        ' The program's "c:\SelvaRix\Downloads\" as Mono maps it; File.Exists and File.Delete map no "\".
+        Dim destino As String = "c:/SelvaRix/Downloads/"
         If IO.File.Exists(destino & "teamviewer.exe") Then IO.File.Delete(destino & "teamviewer.exe")
         Executar(Sub()
                      frm.ListBox1.ClearSelected()
@@ -62,13 +63,14 @@ Public Class UteisFTPTestes
                      frm.ListBox1.SelectedItem = "teamviewer.exe"
                      frm.cmdBaixar.PerformClick()
                  End Sub)
-        Assert.True(Esperar(Function() frm.pgProgresso.Value = 100))
+        Assert.True(Esperar(Function() frm.pgProgresso.Value = 100 AndAlso frm.cmdBaixar.Text = "Copiar Arquivo"))
         Assert.Equal("acesso remoto", IO.File.ReadAllText(destino & "teamviewer.exe"))
 
-        ' Under Mono the Explorer call that ends a download fails (the trailing "\" of its argument is read
-        ' as an escape), so the button keeps its "Cancelar Download" text: one click brings it back.
+        ' The finished download leaves nothing pending: a second one stays on disk.
+        IO.File.Delete(destino & "teamviewer.exe")
         Executar(Sub() frm.cmdBaixar.PerformClick())
-        Assert.Equal("Copiar Arquivo", Valor(Function() frm.cmdBaixar.Text))
+        Assert.True(Esperar(Function() frm.cmdBaixar.Text = "Copiar Arquivo" AndAlso IO.File.Exists(destino & "teamviewer.exe")))
+        Assert.Equal("acesso remoto", IO.File.ReadAllText(destino & "teamviewer.exe"))
 
         LimparMensagens()
         CancelarNoPrimeiroProgresso(frm.lblProgresso, frm.cmdBaixar)

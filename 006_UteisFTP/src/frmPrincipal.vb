@@ -67,7 +67,7 @@ Public Class frmPrincipal
             MessageBox.Show("Download Cancelado!", " Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
             cancelado = "NAO"
         Else
-            Process.Start("Explorer", "c:\Selvarix\Downloads\")
+            Process.Start("Explorer", "c:\Selvarix\Downloads")
         End If
 
         If cmdBaixar.Text = "Cancelar Download" Then
