@@ -64,11 +64,13 @@ Public Class Sync360Testes
     End Sub
 
     <Fact>
-    Public Sub S2_MascaraDeCnpjECpfAoSairDoCampo()
+    Public Sub S2_MascaraDeCnpjECpfAoSairDoCampoDuasVezes()
         Dim frm = Abrir()
         Dim sair = Function(texto As String) Valor(Function()
                                                        frm.txtcnpj.Text = texto
-                                                       GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.txtcnpj, {EventArgs.Empty})
+                                                       For vez = 1 To 2
+                                                           GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.txtcnpj, {EventArgs.Empty})
+                                                       Next
                                                        Return frm.txtcnpj.Text
                                                    End Function)
         Assert.Equal("12.345.678/0001-90", sair("12345678000190"))

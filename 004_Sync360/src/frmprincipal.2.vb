@@ -47,14 +47,14 @@ Partial Public Class frmprincipal
     End Sub
 
     ''' <summary>
-    ''' The text must hold digits only, because Convert.ToUInt64 throws on any other character.
+    ''' Only its digits count (RemoverFormatacaoCNPJ), so a masked CPF or CNPJ keeps its mask.
     ''' Eleven digits get the CPF mask and fourteen get the CNPJ mask. For example, "12345678901"
     ''' becomes "123.456.789-01". Other lengths are left untouched.
     ''' </summary>
     Private Sub txtcnpj_LostFocus(sender As Object, e As EventArgs) Handles txtcnpj.LostFocus
         ' Aplica a formatação ao perder o foco
         ' Obtém o texto do CNPJ
-        Dim cnpj As String = txtcnpj.Text
+        Dim cnpj As String = RemoverFormatacaoCNPJ(txtcnpj.Text)
 
         ' Verifica se o CNPJ tem o tamanho correto
         If cnpj.Length = 11 Then
