@@ -82,25 +82,28 @@ static int copiar(char *destino, int tamanho, const char *origem)
     return n;
 }
 
-int GetPrivateProfileString(const char *app, const char *key, const char *padrao, char *retorno,
-                            int tamanho, const char *arquivo)
+int GetPrivateProfileString(char *app, char *key, char *padrao, char *retorno, int tamanho, char *arquivo)
 {
     char nome[LINHA], linha[LINHA], *atual, *valor;
-    int dentro = 0;
+    int dentro = 0, n = -1;
     FILE *f;
     caminho_unix(arquivo, nome, sizeof nome);
     if ((f = fopen(nome, "r"))) {
-        while (fgets(linha, sizeof linha, f)) {
-            if ((atual = secao(linha))) {
+        while (n < 0 && fgets(linha, sizeof linha, f)) {
+            if ((atual = secao(linha)))
                 dentro = strcasecmp(atual, app) == 0;
-            } else if (dentro && (atual = chave(linha, &valor)) && strcasecmp(atual, key) == 0) {
-                fclose(f);
-                return copiar(retorno, tamanho, valor);
-            }
+            else if (dentro && (atual = chave(linha, &valor)) && strcasecmp(atual, key) == 0)
+                n = copiar(retorno, tamanho, valor);
         }
         fclose(f);
     }
-    return copiar(retorno, tamanho, padrao ? padrao : "");
+    if (n < 0)
+        n = copiar(retorno, tamanho, padrao ? padrao : "");
+    devolver(app);
+    devolver(key);
+    devolver(padrao);
+    devolver(arquivo);
+    return n;
 }
 
 int WritePrivateProfileString(char *app, char *key, char *texto, char *arquivo)

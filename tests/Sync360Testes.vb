@@ -26,7 +26,7 @@ Public Class Sync360Testes
     End Function
 
     <Fact>
-    Public Sub Abertura_CarregaOsPadroesLigaOTimerEABandeja()
+    Public Sub S1_SemIniCarregaOsPadroesLigaOTimerEABandejaEGravaSemRedigitar()
         If IO.File.Exists(Ini) Then IO.File.Delete(Ini)
         Dim frm = Valor(Function()
                             Dim novo As New Sync360.frmprincipal()
@@ -34,6 +34,15 @@ Public Class Sync360Testes
                             Return novo
                         End Function)
         Assert.Equal("00.000.000/0000-00|localhost|SelvarixDB|c:\Selvarix\Importar|True|True", Valor(Function() String.Join("|", frm.txtcnpj.Text, frm.txtendmysql_filiais.Text, frm.txtnomebancomysqlExt.Text, frm.txtDiretorioArquivosImportarSelvaRix.Text, frm.tmrEnvio.Enabled, frm.ntyBandeja.Visible)))
+        Assert.Equal("Protegid@|Protegid@|Protegid@", Valor(Function() String.Join("|", frm.txtsenhamysql.Text, frm.txtsenhamysqlExt.Text, frm.txtsenhamysql_filiais.Text)))
+
+        Executar(Sub() frm.Button1.PerformClick())
+        Dim linhas = IO.File.ReadAllLines(Ini)
+        Assert.Equal(26, linhas.Count(Function(l) l.Contains("=")))
+        For Each chave In {"SenhaMYSQL=", "SenhaMYSQLExt=", "SenhaMYSQL_filiais="}
+            Assert.Contains(chave & frm.CriptografarTexto("Protegid@", 125), linhas)
+        Next
+        Assert.DoesNotContain(linhas, Function(l) l.Contains("Protegid@"))
         Executar(Sub() frm.Dispose())
     End Sub
 
