@@ -38,15 +38,13 @@ Public Class TheFlashBackupTestes
         Dim zip As String = IO.Path.Combine("/tmp", nome)
         IO.File.WriteAllText(zip, "conteúdo do backup")
         Dim log As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EnvioFTP", "LogBackup.ini")
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(log))
-        If IO.File.Exists(log) Then IO.File.Delete(log)
+        IO.File.WriteAllText(log, "[DadosBackup]" & vbCrLf)
 
         Dim processo = Iniciar("-c=" & zip & " -a=" & nome)
         Try
             Dim enviado As String = IO.Path.Combine(Dados, "ftp", "BackupClientes", nome)
-            Assert.True(Aguardar(Function() IO.File.Exists(log)))
+            Assert.True(Aguardar(Function() IO.File.ReadAllLines(log).Contains("UltimoBackup=" & Now.ToString("dd/MM/yyyy"))))
             Assert.Equal("conteúdo do backup", IO.File.ReadAllText(enviado))
-            Assert.Contains("UltimoBackup=" & Now.ToString("dd/MM/yyyy"), IO.File.ReadAllLines(log))
         Finally
             Encerrar(processo)
         End Try
