@@ -64,8 +64,7 @@ Public Class AtualizadorWebTestes
     Public Sub A3_BaixaOSelecionadoCancelaENadaSelecionadoNaoFazNada()
         Abrir()
         Dim frm = Valor(Function() MyProject.Forms.frmPrincipal)
-        ' The program's "c:\SelvaRix\Downloads\" as Mono maps it; File.Exists and File.Delete map no "\".
-        Dim destino As String = "c:/SelvaRix/Downloads/"
+        Dim destino As String = Downloads
         If IO.File.Exists(destino & "driver.zip") Then IO.File.Delete(destino & "driver.zip")
         Executar(Sub()
                      frm.rbwindows.PerformClick()

@@ -8,6 +8,8 @@ Imports System.Threading
 Public Module Ui
 
     Public ReadOnly Dados As String = If(Environment.GetEnvironmentVariable("STUBS_DADOS"), "/var/tmp/selvarix-stubs")
+    ' The programs' "c:\SelvaRix\Downloads\" as Mono maps it; File.Exists and File.Delete map no "\".
+    Public ReadOnly Downloads As String = "c:/SelvaRix/Downloads/"
     Private controle As Control
     Private ReadOnly textos As New List(Of String)
     Private ReadOnly fechadas As New HashSet(Of Form)

@@ -50,8 +50,7 @@ Public Class UteisFTPTestes
     Public Sub U3_CopiaOSelecionadoCancelaENadaSelecionadoNaoFazNada()
         Abrir()
         Dim frm = Valor(Function() MyProject.Forms.frmPrincipal)
-        ' The program's "c:\SelvaRix\Downloads\" as Mono maps it; File.Exists and File.Delete map no "\".
-        Dim destino As String = "c:/SelvaRix/Downloads/"
+        Dim destino As String = Downloads
         If IO.File.Exists(destino & "teamviewer.exe") Then IO.File.Delete(destino & "teamviewer.exe")
         Executar(Sub()
                      frm.ListBox1.ClearSelected()
