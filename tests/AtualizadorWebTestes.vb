@@ -58,6 +58,17 @@ Public Class AtualizadorWebTestes
         Assert.Equal("instalador.exe|1 Arquivo encontrado", listar(frm.rbInstaladores))
         Assert.Equal("driver.zip,grande.iso|2 Arquivos encontrados", listar(frm.rbwindows))
         Assert.Equal("leia.txt,pdv.zip|2 Arquivos encontrados", listar(frm.rbAutomacao))
+
+        ' A folder that the server lacks shows the server's error and leaves the list empty.
+        Dim pasta As String = IO.Path.Combine(Dados, "ftp", "Web", "Arquivos_Uteis", "SelvaRix")
+        IO.Directory.Move(pasta, pasta & ".fora")
+        Try
+            LimparMensagens()
+            Assert.StartsWith("|", listar(frm.rbInstaladores))
+            Assert.True(EsperarMensagem("550"))
+        Finally
+            IO.Directory.Move(pasta & ".fora", pasta)
+        End Try
     End Sub
 
     <Fact>

@@ -16,35 +16,44 @@ Public Class frmPrincipal
     Public Function GetFileList(ByVal host As String, ByVal username As String, ByVal password As String, ByVal currentdirectory As String) As List(Of String)
 
         Dim i As Integer = 0
+        Dim files As New List(Of String)
         Dim request As FtpWebRequest = System.Net.FtpWebRequest.Create(host & currentdirectory)
         request.Credentials = New NetworkCredential(username, password)
         request.KeepAlive = True
         request.Method = System.Net.WebRequestMethods.Ftp.ListDirectory
         Dim reader As StreamReader
-        Dim response As FtpWebResponse = request.GetResponse()
+        Dim response As FtpWebResponse
+        Try
+            response = request.GetResponse()
 
 
-        reader = New StreamReader(response.GetResponseStream())
+            reader = New StreamReader(response.GetResponseStream())
 
 
-        Dim curfile As String
-        curfile = reader.ReadLine()
-        Do Until IsNothing(curfile)
-            i = i + 1
-            If i = 1 Then
-                lblCount.Text = i & " Arquivo encontrado"
-            Else
-                lblCount.Text = i & " Arquivos encontrados"
-            End If
-            lblCount.Refresh()
-            ListBox1.Items.Add(curfile)
+            Dim curfile As String
             curfile = reader.ReadLine()
+            Do Until IsNothing(curfile)
+                i = i + 1
+                If i = 1 Then
+                    lblCount.Text = i & " Arquivo encontrado"
+                Else
+                    lblCount.Text = i & " Arquivos encontrados"
+                End If
+                lblCount.Refresh()
+                ListBox1.Items.Add(curfile)
+                files.Add(curfile)
+                curfile = reader.ReadLine()
 
-        Loop
+            Loop
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, " Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            If response IsNot Nothing Then response.Close()
+        End Try
 
-        reader.Close()
-        response.Close()
         request = Nothing
+        Return files
 
     End Function
 
@@ -71,6 +80,8 @@ Public Class frmPrincipal
             My.Computer.FileSystem.DeleteFile(destino & curItem)
             MessageBox.Show("Download Cancelado!", " Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
             cancelado = "NAO"
+        ElseIf e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, " Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Process.Start("Explorer", "c:\Selvarix\Downloads\" & curItem)
         End If
