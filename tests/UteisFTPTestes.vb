@@ -5,6 +5,7 @@ Public Class UteisFTPTestes
     Shared Sub New()
         ArquivoNoServidor("Web/XD_Uteis/Uteis/teamviewer.exe", "acesso remoto")
         ArquivoNoServidor("Web/XD_Uteis/Uteis/grande.iso", "iso", 100L * 1024 * 1024)
+        ArquivoNoServidor("Web/XD_Uteis/Uteis/removido.txt", "listado e depois removido")
     End Sub
 
     ' The program starts at frmSenha; the right password opens frmPrincipal, whose Load lists the Uteis folder.
@@ -79,6 +80,16 @@ Public Class UteisFTPTestes
                  End Sub)
         Assert.True(EsperarMensagem("Download Cancelado!"))
         Assert.False(IO.File.Exists(destino & "grande.iso"))
+
+        ' A listed file that the server no longer has is reported as an error, not as copied.
+        IO.File.Delete(IO.Path.Combine(Dados, "ftp", "Web/XD_Uteis/Uteis/removido.txt"))
+        LimparMensagens()
+        Executar(Sub()
+                     frm.ListBox1.SelectedItem = "removido.txt"
+                     frm.cmdBaixar.PerformClick()
+                 End Sub)
+        Assert.True(EsperarMensagem("404"))
+        Assert.True(Esperar(Function() frm.cmdBaixar.Text = "Copiar Arquivo"))
     End Sub
 
 End Class

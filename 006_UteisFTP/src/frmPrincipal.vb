@@ -5,7 +5,7 @@ Public Class frmPrincipal
     Public pastaftp As String
     Public destino As String
     Public Function GetFileList(ByVal host As String, ByVal username As String, ByVal password As String, ByVal currentdirectory As String) As List(Of String)
-        Dim files As List(Of String)
+        Dim files As New List(Of String)
         Dim contador As Integer = 0
         'first one should get a Ftp Request object with Ftp host
         Dim _FTPRequest As System.Net.FtpWebRequest = CType(WebRequest.Create(host & currentdirectory), FtpWebRequest)
@@ -19,24 +19,32 @@ Public Class frmPrincipal
 
         ' Create a Ftp Response Object and assigne the Request Object to it 
         '  by calling GetResponse() menthod on Request Object
-        Dim _FTPResponse As FtpWebResponse = CType(_FTPRequest.GetResponse, FtpWebResponse)
-        'Now get the actual data 
-        Dim _IO As StreamReader = New StreamReader(_FTPResponse.GetResponseStream)
-        Dim line As String = _IO.ReadLine
-        Do While Not line Is Nothing
-            contador = contador + 1
-            If contador = 1 Then
-                Me.lblCount.Text = contador & " Arquivo encontrado"
-            Else
-                Me.lblCount.Text = contador & " Arquivos encontrados"
-            End If
-            lblCount.Refresh()
-            Me.ListBox1.Items.Add(line)
-            line = _IO.ReadLine
-        Loop
-        'close the Response and Reader streams
-        _IO.Close()
-        _FTPResponse.Close()
+        Dim _FTPResponse As FtpWebResponse
+        Dim _IO As StreamReader
+        Try
+            _FTPResponse = CType(_FTPRequest.GetResponse, FtpWebResponse)
+            'Now get the actual data 
+            _IO = New StreamReader(_FTPResponse.GetResponseStream)
+            Dim line As String = _IO.ReadLine
+            Do While Not line Is Nothing
+                contador = contador + 1
+                If contador = 1 Then
+                    Me.lblCount.Text = contador & " Arquivo encontrado"
+                Else
+                    Me.lblCount.Text = contador & " Arquivos encontrados"
+                End If
+                lblCount.Refresh()
+                Me.ListBox1.Items.Add(line)
+                files.Add(line)
+                line = _IO.ReadLine
+            Loop
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, " Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            'close the Response and Reader streams
+            If _IO IsNot Nothing Then _IO.Close()
+            If _FTPResponse IsNot Nothing Then _FTPResponse.Close()
+        End Try
         _FTPRequest = Nothing
         Return files
     End Function
@@ -66,6 +74,8 @@ Public Class frmPrincipal
             My.Computer.FileSystem.DeleteFile(destino & curItem)
             MessageBox.Show("Download Cancelado!", " Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
             cancelado = "NAO"
+        ElseIf e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, " Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Process.Start("Explorer", "c:\Selvarix\Downloads")
         End If
