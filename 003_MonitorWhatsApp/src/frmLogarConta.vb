@@ -33,17 +33,20 @@ Public Class frmLogarConta
 
 
         Try
-            Dim newStream As System.IO.Stream = request.GetRequestStream()
-            newStream.Write(bytes, 0, bytes.Length)
-            newStream.Close()
+            Using newStream As System.IO.Stream = request.GetRequestStream()
+                newStream.Write(bytes, 0, bytes.Length)
+                newStream.Close()
+            End Using
 
-            Dim response As System.Net.HttpWebResponse = request.GetResponse()
-            Dim reader As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream)
+            Using response As System.Net.HttpWebResponse = request.GetResponse()
+                Dim reader As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream)
 
-            Esperar(2400)
+                Esperar(2400)
+            End Using
 
         Catch ex As Exception
 
+            Throw
 
         End Try
 
@@ -100,6 +103,7 @@ Public Class frmLogarConta
         Catch ex As Exception
 
             GravarErro("Erro Retorno API: " + ex.Message)
+            Exit Sub
 
         End Try
 
@@ -180,25 +184,27 @@ Public Class frmLogarConta
 
         Try
 
-            Dim client As New System.Net.Http.HttpClient()
-            client.DefaultRequestHeaders.Accept.Clear()
-            client.DefaultRequestHeaders.Accept.Add(New System.Net.Http.Headers.MediaTypeWithQualityHeaderValue("application/json"))
+            Using client As New System.Net.Http.HttpClient()
+                client.DefaultRequestHeaders.Accept.Clear()
+                client.DefaultRequestHeaders.Accept.Add(New System.Net.Http.Headers.MediaTypeWithQualityHeaderValue("application/json"))
 
-            Dim conteudo As New System.Net.Http.FormUrlEncodedContent(parametros)
+                Dim conteudo As New System.Net.Http.FormUrlEncodedContent(parametros)
 
-            Dim response As System.Net.Http.HttpResponseMessage = Await client.PostAsync(url, conteudo)
+                Using response As System.Net.Http.HttpResponseMessage = Await client.PostAsync(url, conteudo)
 
-            Dim statusCode As String = response.StatusCode.ToString()
+                    Dim statusCode As String = response.StatusCode.ToString()
 
-            If response.IsSuccessStatusCode Then
+                    If response.IsSuccessStatusCode Then
 
-                Dim json As String = response.Content.ReadAsStringAsync().Result
+                        Dim json As String = response.Content.ReadAsStringAsync().Result
 
-                Dim dtResultado As DataTable = Newtonsoft.Json.JsonConvert.DeserializeObject(Of DataTable)(json)
+                        Dim dtResultado As DataTable = Newtonsoft.Json.JsonConvert.DeserializeObject(Of DataTable)(json)
 
-                Return dtResultado
+                        Return dtResultado
 
-            End If
+                    End If
+                End Using
+            End Using
 
         Catch ex As Exception
 
