@@ -81,12 +81,16 @@ class Web(http.server.SimpleHTTPRequestHandler):
 
 
 class Pix(http.server.BaseHTTPRequestHandler):
-    """The PIX billing API over TLS: a static QR code is a new id and a blank PNG. Nothing here marks
-    a payment as paid."""
+    """The PIX billing API over TLS: a static QR code is a new id and a blank PNG; a body that is not
+    JSON is refused. Nothing here marks a payment as paid."""
 
     def do_POST(self):
-        self.rfile.read(int(self.headers.get("Content-Length", 0)))
+        corpo = self.rfile.read(int(self.headers.get("Content-Length", 0)))
         if self.path.startswith("/api/v3/pix/qrCodes/static"):
+            try:
+                json.loads(corpo)
+            except ValueError:
+                return responder(self, '{"errors":[{"code":"invalid_object"}]}', 400)
             responder(self, json.dumps({"id": uuid.uuid4().hex, "encodedImage": PNG_EM_BRANCO}))
         else:
             responder(self, '{"errors":[]}', 404)

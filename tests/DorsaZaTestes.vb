@@ -8,10 +8,10 @@ Public Class DorsaZaTestes
     End Function
 
     ' A seeded client, its CNPJ in config.ini, the ping pointed at this machine; then the form as the program opens it.
-    Private Shared Function Abrir() As DorsaZa.frmPrincipal
+    Private Shared Function Abrir(Optional mensalidade As String = "150.00") As DorsaZa.frmPrincipal
         DorsaZa.My.MySettings.Default("EnderecoTesteInternet") = "127.0.0.1"
         IO.File.WriteAllText(Pasta & "\config.ini", """SelvaRix"",""" & Cnpj & """,""1""" & vbCrLf)
-        Banco("REPLACE INTO clientes (cpfcgc, cliente, endereco, bairro, cep, cidade, estado, fax, email, dia_vencimento, revenda_responsavel, contato_revenda, valor_manutencao, taxa_operacao_financeira) VALUES ('" & Cnpj & "', 'Mercado Exemplo Ltda', 'Rua das Flores, 100', 'Centro', '01001-000', 'São Paulo', 'SP', '11987654321', 'contato@mercado.example', 10, 'Revenda Exemplo', 'Maria', 150.00, 2.50)")
+        Banco("REPLACE INTO clientes (cpfcgc, cliente, endereco, bairro, cep, cidade, estado, fax, email, dia_vencimento, revenda_responsavel, contato_revenda, valor_manutencao, taxa_operacao_financeira) VALUES ('" & Cnpj & "', 'Mercado Exemplo Ltda', 'Rua das Flores, 100', 'Centro', '01001-000', 'São Paulo', 'SP', '11987654321', 'contato@mercado.example', 10, 'Revenda Exemplo', 'Maria', " & mensalidade & ", 2.50)")
         Return Valor(Function()
                          Dim frm As New DorsaZa.frmPrincipal()
                          frm.Show()
@@ -53,6 +53,11 @@ Public Class DorsaZaTestes
         LimparMensagens()
         Fechar(frm)
         Assert.Contains(Mensagens(), Function(m) m.Contains("Deseja fechar o formulário mesmo assim?"))
+
+        ' A total of a thousand reais or more (R$ 1.502,50) gets its QR code too.
+        Dim caro = Abrir("1500.00")
+        Assert.Matches("^[0-9a-f]{32}$", IdDoQrCode(caro))
+        Fechar(caro)
     End Sub
 
     <Fact>

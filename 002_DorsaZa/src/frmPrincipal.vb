@@ -104,8 +104,8 @@ Public Class frmPrincipal
     Private Function MontaBodyAsaas(var_addressKey As String, var_description As String, var_value As String) As String
         'Remove caracteres iniciais de R$
         var_value = var_value.Substring(3)
-        ' Substitui a vírgula (,) pelo ponto (.)
-        var_value = var_value.Replace(",", ".")
+        ' Remove o ponto (.) de milhar e substitui a vírgula (,) pelo ponto (.)
+        var_value = var_value.Replace(".", "").Replace(",", ".")
         MontaBodyAsaas = "{" + vbCrLf +
             "" + Chr(34) + "addressKey" + Chr(34) + ": " + Chr(34) + var_addressKey + Chr(34) + "," + vbCrLf +
             "" + Chr(34) + "description" + Chr(34) + ": " + Chr(34) + var_description + Chr(34) + "," + vbCrLf +
@@ -127,7 +127,7 @@ Public Class frmPrincipal
 
         ' Remove os pontos (.) e a vírgula (,)
         var_valor = var_valor.Replace(".", "").Replace(",", "")
-        var_valor = CInt(var_valor) * 100  ' Convertendo para centavos.
+        var_valor = CInt(var_valor)  ' Sem os separadores o valor já está em centavos.
 
         MontaBody = "{" + vbCrLf +
     " " + Chr(34) + "closed" + Chr(34) + ": true," + vbCrLf +
@@ -281,6 +281,8 @@ Public Class frmPrincipal
         '
         ' Salvando a imagem no disco
         image.Save(Application.StartupPath + "pcQRCode.jpg", ImageFormat.Png)
+        image.Dispose()
+        ms.Dispose()
 
 
     End Sub
@@ -826,6 +828,7 @@ Public Class frmPrincipal
             Next
         Catch ex As Exception
             Dim erroRetorno = ex
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
@@ -897,6 +900,7 @@ Public Class frmPrincipal
     ' Gravar mensagem para api enviar
     '
     Public Async Sub GravarMensagemAPI(celular As String, mensagem As String)
+        Dim datatime As Date = Date.Now
         If Not celular.StartsWith("55") Then
             celular = "55" & celular
         End If
