@@ -1,7 +1,7 @@
 #!/bin/bash
 # Start script of the stand-ins (run as root; running it twice is harmless): points the code's host
-# names at this machine, starts MariaDB with the parts' schemas, makes the certificate that Mono trusts
-# for the PIX API stand-in, and starts the stand-in servers of servidores.py in the background.
+# names at this machine, starts MariaDB with the parts' schemas, makes the certificates that Mono trusts
+# for the PIX API and SMTP stand-ins, and starts the stand-in servers of servidores.py in the background.
 set -e
 AQUI=$(cd "$(dirname "$0")" && pwd)
 DADOS=${STUBS_DADOS:-/var/tmp/selvarix-stubs}
@@ -25,9 +25,16 @@ if [ ! -f "$DADOS/asaas.crt" ]; then
     cp "$DADOS/asaas.crt" /usr/local/share/ca-certificates/asaas-stub.crt
     update-ca-certificates >/dev/null 2>&1
 fi
+if [ ! -f "$DADOS/smtp.crt" ]; then
+    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=smtp.backupsuporte.example" \
+        -addext "subjectAltName=DNS:smtp.backupsuporte.example" -keyout "$DADOS/smtp.key" -out "$DADOS/smtp.crt" 2>/dev/null
+    cp "$DADOS/smtp.crt" /usr/local/share/ca-certificates/smtp-stub.crt
+    update-ca-certificates >/dev/null 2>&1
+fi
 
 if ! pgrep -f "stubs/servidores.py" >/dev/null; then
     STUBS_DADOS="$DADOS" nohup /usr/bin/python3 "$AQUI/servidores.py" "$DADOS/asaas.crt" "$DADOS/asaas.key" \
+        "$DADOS/smtp.crt" "$DADOS/smtp.key" \
         >"$DADOS/servidores.log" 2>&1 &
 fi
 for porta in 21 80 443 587 3306; do

@@ -5,6 +5,7 @@ import datetime, http.server, json, os, ssl, sys, threading, time, urllib.parse,
 
 import pymysql
 from aiosmtpd.controller import Controller
+from aiosmtpd.smtp import AuthResult
 from pyftpdlib.authorizers import AuthenticationFailed, DummyAuthorizer
 from pyftpdlib.handlers import FTPHandler
 from pyftpdlib.servers import FTPServer
@@ -106,6 +107,11 @@ class Correio:
         return "250 OK"
 
 
+def autenticar(servidor, sessao, envelope, mecanismo, dados):
+    """SMTP login: accepts the user/password pair that TheFlashBackup sends."""
+    return AuthResult(success=(dados.login, dados.password) == (b"suporte@backupsuporte.example", b"<SENHA_SMTP>"))
+
+
 def main():
     for pasta in (WEB, WHATSAPP, EMAILS, os.path.join(FTP_RAIZ, "BackupClientes")):
         os.makedirs(pasta, exist_ok=True)
@@ -117,7 +123,13 @@ def main():
     contexto.load_cert_chain(sys.argv[1], sys.argv[2])
     pix.socket = contexto.wrap_socket(pix.socket, server_side=True)
     threading.Thread(target=pix.serve_forever, daemon=True).start()
-    Controller(Correio(), hostname="0.0.0.0", port=587).start()
+    # STARTTLS with its own certificate; TLS 1.0 too, the only version that Mono's SmtpClient offers.
+    contexto_smtp = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
+    contexto_smtp.load_cert_chain(sys.argv[3], sys.argv[4])
+    contexto_smtp.minimum_version = ssl.TLSVersion.TLSv1
+    contexto_smtp.set_ciphers("DEFAULT:@SECLEVEL=0")
+    Controller(Correio(), hostname="0.0.0.0", port=587, tls_context=contexto_smtp, require_starttls=True,
+               authenticator=autenticar).start()
     while True:
         time.sleep(3600)
 

@@ -70,6 +70,7 @@ Public Class frmprincipal
         oSmtp.Credentials = New System.Net.NetworkCredential(aEmailDe, aEmail2)
         oSmtp.Host = aSMTP
         oSmtp.Port = 587
+        oSmtp.EnableSsl = True
         ' A send failure is caught here, so the caller continues the same way whether or not the
         ' email was sent.
         Try
@@ -79,6 +80,7 @@ Public Class frmprincipal
         Catch ex As Exception
         End Try
         oEmail.Dispose()
+        oSmtp.Dispose()
 
     End Function
 
@@ -130,8 +132,8 @@ Public Class frmprincipal
         sSenha = sSenhaFTP
 
         Try
-            ' The upload shows a progress dialog and uses a 500 ms timeout.
-            My.Computer.Network.UploadFile(sArquivoOrigem, sArquivoDestino, sUsuario, sSenha, True, 500)
+            ' The upload shows a progress dialog and uses a 100 s timeout.
+            My.Computer.Network.UploadFile(sArquivoOrigem, sArquivoDestino, sUsuario, sSenha, True, 100000)
 
             Dim DataHora As Date = DateTime.Now.ToString
             ' Runs only after the upload returns without error. The date uses the current
