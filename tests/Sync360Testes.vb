@@ -7,8 +7,8 @@ Public Class Sync360Testes
         Return Sql("SelvarixDB", "selvarix", "Protegid@", comando)
     End Function
 
-    ' A form whose sync360.ini points the three connections at this machine and the folders at the test's own.
-    Private Function Abrir(Optional intervalo As Integer = 0) As Sync360.frmprincipal
+    ' A form whose sync360.ini points the three connections at this machine (or the branch one elsewhere) and the folders at the test's own.
+    Private Function Abrir(Optional intervalo As Integer = 0, Optional filiais As String = "http://127.0.0.1/api/") As Sync360.frmprincipal
         Dim frm = Valor(Function() New Sync360.frmprincipal())
         Dim senha As String = frm.CriptografarTexto("Protegid@", 125)
         For Each sub_pasta In {"Filiais", "Vendas", "Importar"}
@@ -16,8 +16,8 @@ Public Class Sync360Testes
         Next
         IO.File.WriteAllText(Ini, String.Join(vbCrLf, "[Dados Loja]", "CNPJ=12.345.678/0001-90", "Id PDV=Term01",
             "Pasta Vendas=" & pasta & "/Vendas", "Pasta Sincronizacao filiais=" & pasta & "/Filiais", "Pasta Sincronizacao importar SelvaRix=" & pasta & "/Importar",
-            "[Dados_MYSQL_local]", "SenhaMYSQL=" & senha, "[Dados_MYSQL_Ext]", "SenhaMYSQLExt=" & senha,
-            "[Dados_MYSQL_filiais]", "SenhaMYSQL_filiais=" & senha, "EndPoint_filiais=http://127.0.0.1/api/") & vbCrLf)
+            "[Dados_MYSQL_local]", "SenhaMYSQL=" & senha, "[Dados_MYSQL_Ext]", "SenhaMYSQLExt=" & senha, "EndPointExt=http://127.0.0.1/api/",
+            "[Dados_MYSQL_filiais]", "SenhaMYSQL_filiais=" & senha, "EndPoint_filiais=" & filiais) & vbCrLf)
         Executar(Sub()
                      frm.Show()
                      If intervalo > 0 Then frm.tmrEnvio.Interval = intervalo
@@ -119,14 +119,22 @@ Public Class Sync360Testes
     <Fact>
     Public Sub S4_EnviaOsArquivosDeVendasAoBancoExterno()
         Dim venda As String = CStr(New Random().Next(100000, 999999))
-        Dim frm = Abrir()
+        ' The external database's own endpoint, with the branch one pointed at a closed port.
+        Dim frm = Abrir(filiais:="http://127.0.0.1:9/api/")
         Dim itens As String = IO.Path.Combine(pasta, "Vendas", "ITENS_VENDIDOS_" & venda & ".txt")
         Dim totais As String = IO.Path.Combine(pasta, "Vendas", "TOTALIZADORES_" & venda & ".txt")
+        Dim totais2 As String = IO.Path.Combine(pasta, "Vendas", "TOTALIZADORES_" & venda & "_2.txt")
         IO.File.WriteAllText(itens, venda & ";2026-12-15;789;1;25,90;ARROZ;5,00;MERCEARIA;25,90;20,90;UN;0;10;N;1" & vbCrLf)
         IO.File.WriteAllText(totais, venda & ";DINHEIRO;25,90;2026-12-15;10:00;CAIXA1;01;1;0;N;N;10" & vbCrLf)
-        Executar(Sub() frm.tmrEnvio.Interval = 300)
+        IO.File.WriteAllText(totais2, venda & "2;PIX;9,90;2026-12-15;10:05;CAIXA1;01;1;0;N;N;11" & vbCrLf)
+        ' One sync cycle sends every file.
+        Executar(Sub()
+                     AddHandler frm.bgw_sync.RunWorkerCompleted, Sub() frm.tmrEnvio.Enabled = False
+                     frm.tmrEnvio.Interval = 300
+                 End Sub)
 
-        Assert.True(Esperar(Function() IO.File.Exists(IO.Path.ChangeExtension(itens, ".old")) AndAlso IO.File.Exists(IO.Path.ChangeExtension(totais, ".old")), 60))
+        Assert.True(Esperar(Function() {itens, totais, totais2}.All(Function(f) IO.File.Exists(IO.Path.ChangeExtension(f, ".old"))), 60))
+        Assert.Equal({"DINHEIRO", "PIX"}, Banco("SELECT formapg FROM totalizadores WHERE idvenda IN ('" & venda & "', '" & venda & "2') ORDER BY formapg").Rows.Cast(Of DataRow)().Select(Function(r) r("formapg").ToString()))
         Dim item As DataRow = Banco("SELECT * FROM itens_vendidos WHERE idVenda = '" & venda & "'").Rows(0)
         Assert.Equal("ARROZ|Term01|12.345.678/0001-90|10|NAO", String.Join("|", item("descricao"), item("id_pdv"), item("id_loja_cnpj"), item("id_cliente"), item("cancelado")))
         Dim total As DataRow = Banco("SELECT * FROM totalizadores WHERE idvenda = '" & venda & "'").Rows(0)

@@ -103,12 +103,16 @@ Partial Public Class frmprincipal
         End If
     End Sub
 
+    Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
+
     ''' <summary>
     ''' This runs on the worker thread, so the icon assignment is marshalled to the UI thread
-    ''' through Invoke. The previous icon is disposed before it is replaced.
+    ''' through Invoke. The previous icon's handle is destroyed and the icon disposed before it is
+    ''' replaced.
     ''' </summary>
     Private Sub UpdateTrayIcon(ByVal imageIndex As Integer)
         If currentIcon IsNot Nothing Then
+            DestroyIcon(currentIcon.Handle)
             currentIcon.Dispose()
         End If
         currentIcon = Icon.FromHandle(CType(imgList.Images(imageIndex), Bitmap).GetHicon())
@@ -450,6 +454,8 @@ Partial Public Class frmprincipal
 
             For i = 0 To files.Length - 1
                 file = files.GetValue(i)
+                var_sql = ""
+                vListaImei = ""
                 mens_sql = "idvenda, formapg, valor, data, hora, operador, terminal, indPagNF, Troco, venda_web,id_pdv, id_loja_cnpj, id_razao_loja, id_nome_loja_auxiliar, id_cliente, delivery"
                 Using objReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(file.ToString, System.Text.Encoding.UTF8)
                     With objReader

@@ -25,7 +25,9 @@ Partial Public Class frmprincipal
         '---------------------------------------------------------------------------------------
         Dim teste = WritePrivateProfileString("Dados_MYSQL_local", "CaminhoServidor", txtendmysql.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste Then
+        If teste = 0 Then
+            MessageBox.Show("Não foi possível gravar " & Application.StartupPath & "\sync360.ini", "Sync360", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         Dim teste1 = WritePrivateProfileString("Dados_MYSQL_local", "NomeBancoMYSQL", txtnomebancomysql.Text,

@@ -195,8 +195,9 @@ Partial Public Class frmprincipal
 
     End Sub
     ''' <summary>
-    ''' Uses the Ext server credentials together with the filiais endpoint. The file is renamed to
-    ''' .old when rows are affected, and to .err when none are affected or the call throws.
+    ''' Uses the Ext server credentials and endpoint. The file is renamed to .old when rows are
+    ''' affected, and to .err when none are affected or the call throws; an earlier .old or .err of the
+    ''' same name is replaced.
     ''' </summary>
     Public Async Sub GravarMensagemAPI(query As String, NomeArquivo As String)
 
@@ -204,7 +205,7 @@ Partial Public Class frmprincipal
 
 
         Try
-            Dim xRetorno As DataTable = Await WebServiceMysqlJsonGenerico(NomeArquivo, query, "InsertUpdateDeleteGenerico", varServidorBancoDadosExt, varUsuarioBancoDadosExt, varNomeBancoDadosExt, varSenhaBancoDadosExt, varEndPoint_filiais)
+            Dim xRetorno As DataTable = Await WebServiceMysqlJsonGenerico(NomeArquivo, query, "InsertUpdateDeleteGenerico", varServidorBancoDadosExt, varUsuarioBancoDadosExt, varNomeBancoDadosExt, varSenhaBancoDadosExt, varEndPointExt)
 
             For Each row As DataRow In xRetorno.Rows
 
@@ -220,6 +221,7 @@ Partial Public Class frmprincipal
                     ' Mova o arquivo para o destino
                     File.Move(NomeArquivo, Path.ChangeExtension(NomeArquivo, ".old"))
                 Else
+                    If File.Exists(Path.ChangeExtension(NomeArquivo, ".err")) Then File.Delete(Path.ChangeExtension(NomeArquivo, ".err"))
                     ' Mova o arquivo para o destino
                     File.Move(NomeArquivo, Path.ChangeExtension(NomeArquivo, ".err"))
                 End If
@@ -228,6 +230,7 @@ Partial Public Class frmprincipal
 
         Catch ex As Exception
 
+            If File.Exists(Path.ChangeExtension(NomeArquivo, ".err")) Then File.Delete(Path.ChangeExtension(NomeArquivo, ".err"))
             ' Mova o arquivo para o destino
             File.Move(NomeArquivo, Path.ChangeExtension(NomeArquivo, ".err"))
 
