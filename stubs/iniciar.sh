@@ -19,18 +19,16 @@ for esquema in "$AQUI"/../00*/*.sql; do
     mysql < "$esquema"
 done
 
-if [ ! -f "$DADOS/asaas.crt" ]; then
-    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=www.asaas.com" \
-        -addext "subjectAltName=DNS:www.asaas.com" -keyout "$DADOS/asaas.key" -out "$DADOS/asaas.crt" 2>/dev/null
-    cp "$DADOS/asaas.crt" /usr/local/share/ca-certificates/asaas-stub.crt
-    update-ca-certificates >/dev/null 2>&1
-fi
-if [ ! -f "$DADOS/smtp.crt" ]; then
-    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=smtp.backupsuporte.example" \
-        -addext "subjectAltName=DNS:smtp.backupsuporte.example" -keyout "$DADOS/smtp.key" -out "$DADOS/smtp.crt" 2>/dev/null
-    cp "$DADOS/smtp.crt" /usr/local/share/ca-certificates/smtp-stub.crt
-    update-ca-certificates >/dev/null 2>&1
-fi
+for certificado in asaas:www.asaas.com smtp:smtp.backupsuporte.example; do
+    nome=${certificado%%:*}
+    host=${certificado#*:}
+    if [ ! -f "$DADOS/$nome.crt" ]; then
+        openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=$host" \
+            -addext "subjectAltName=DNS:$host" -keyout "$DADOS/$nome.key" -out "$DADOS/$nome.crt" 2>/dev/null
+        cp "$DADOS/$nome.crt" "/usr/local/share/ca-certificates/$nome-stub.crt"
+        update-ca-certificates >/dev/null 2>&1
+    fi
+done
 
 if ! pgrep -f "stubs/servidores.py" >/dev/null; then
     STUBS_DADOS="$DADOS" nohup /usr/bin/python3 "$AQUI/servidores.py" "$DADOS/asaas.crt" "$DADOS/asaas.key" \
