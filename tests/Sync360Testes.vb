@@ -36,7 +36,7 @@ Public Class Sync360Testes
         Assert.Equal("00.000.000/0000-00|localhost|SelvarixDB|c:\Selvarix\Importar|True|True", Valor(Function() String.Join("|", frm.txtcnpj.Text, frm.txtendmysql_filiais.Text, frm.txtnomebancomysqlExt.Text, frm.txtDiretorioArquivosImportarSelvaRix.Text, frm.tmrEnvio.Enabled, frm.ntyBandeja.Visible)))
         Assert.Equal("Protegid@|Protegid@|Protegid@", Valor(Function() String.Join("|", frm.txtsenhamysql.Text, frm.txtsenhamysqlExt.Text, frm.txtsenhamysql_filiais.Text)))
 
-        Executar(Sub() frm.Button1.PerformClick())
+        Executar(Sub() frm.btGravar.PerformClick())
         Dim linhas = IO.File.ReadAllLines(Ini)
         Assert.Equal(26, linhas.Count(Function(l) l.Contains("=")))
         For Each chave In {"SenhaMYSQL=", "SenhaMYSQLExt=", "SenhaMYSQL_filiais="}
@@ -55,7 +55,7 @@ Public Class Sync360Testes
                      frm.txtsenhamysql.Text = "s3gr€do"
                      frm.txtendpoint_filiais.Text = "http://127.0.0.1/api/"
                      frm.txtDiretorioArquivosImportarSelvaRix.Text = pasta & "/Outra"
-                     frm.Button1.PerformClick()
+                     frm.btGravar.PerformClick()
                  End Sub)
         Dim linhas = IO.File.ReadAllLines(Ini)
         Assert.Contains("SenhaMYSQL=" & frm.CriptografarTexto("s3gr€do", 125), linhas)

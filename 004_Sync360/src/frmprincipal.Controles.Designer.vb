@@ -1,8 +1,8 @@
 Partial Class frmprincipal
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btGravar As System.Windows.Forms.Button
+    Friend WithEvents btMinimizar As System.Windows.Forms.Button
     Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents tcConfigBanco As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage

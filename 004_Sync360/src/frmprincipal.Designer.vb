@@ -6,8 +6,8 @@ Partial Class frmprincipal
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmprincipal))
-        Me.Button1 = New System.Windows.Forms.Button()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btGravar = New System.Windows.Forms.Button()
+        Me.btMinimizar = New System.Windows.Forms.Button()
         Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
         Me.tcConfigBanco = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
@@ -94,33 +94,33 @@ Partial Class frmprincipal
         Me.TabPage8.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Button1
+        'btGravar
         '
-        Me.Button1.BackColor = System.Drawing.SystemColors.ActiveCaption
-        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.Button1.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
-        Me.Button1.Image = CType(resources.GetObject("Button1.Image"), System.Drawing.Image)
-        Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.Button1.Location = New System.Drawing.Point(503, 417)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(138, 52)
-        Me.Button1.TabIndex = 3
-        Me.Button1.Text = "&Gravar"
-        Me.Button1.UseVisualStyleBackColor = False
+        Me.btGravar.BackColor = System.Drawing.SystemColors.ActiveCaption
+        Me.btGravar.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btGravar.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
+        Me.btGravar.Image = CType(resources.GetObject("btGravar.Image"), System.Drawing.Image)
+        Me.btGravar.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btGravar.Location = New System.Drawing.Point(503, 417)
+        Me.btGravar.Name = "btGravar"
+        Me.btGravar.Size = New System.Drawing.Size(138, 52)
+        Me.btGravar.TabIndex = 3
+        Me.btGravar.Text = "&Gravar"
+        Me.btGravar.UseVisualStyleBackColor = False
         '
-        'Button2
+        'btMinimizar
         '
-        Me.Button2.BackColor = System.Drawing.SystemColors.ActiveCaption
-        Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.Button2.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
-        Me.Button2.Image = CType(resources.GetObject("Button2.Image"), System.Drawing.Image)
-        Me.Button2.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.Button2.Location = New System.Drawing.Point(359, 417)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(138, 52)
-        Me.Button2.TabIndex = 3
-        Me.Button2.Text = "&Minimizar"
-        Me.Button2.UseVisualStyleBackColor = False
+        Me.btMinimizar.BackColor = System.Drawing.SystemColors.ActiveCaption
+        Me.btMinimizar.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btMinimizar.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
+        Me.btMinimizar.Image = CType(resources.GetObject("btMinimizar.Image"), System.Drawing.Image)
+        Me.btMinimizar.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btMinimizar.Location = New System.Drawing.Point(359, 417)
+        Me.btMinimizar.Name = "btMinimizar"
+        Me.btMinimizar.Size = New System.Drawing.Size(138, 52)
+        Me.btMinimizar.TabIndex = 3
+        Me.btMinimizar.Text = "&Minimizar"
+        Me.btMinimizar.UseVisualStyleBackColor = False
         '
         'tcConfigBanco
         '
@@ -855,8 +855,8 @@ Partial Class frmprincipal
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(652, 477)
         Me.Controls.Add(Me.TabControl1)
-        Me.Controls.Add(Me.Button2)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btMinimizar)
+        Me.Controls.Add(Me.btGravar)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False

@@ -8,7 +8,7 @@ Partial Public Class frmprincipal
     ''' hides to the tray. Each key replaces its earlier value, and a missing file or section is
     ''' created on the first write.
     ''' </summary>
-    Private Async Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Async Sub btGravar_Click(sender As Object, e As EventArgs) Handles btGravar.Click
         Dim lsU_MYSQL_senha As String
         Dim lsU_MYSQL_senhaExt As String
         Dim lsU_MYSQL_senha_filiais As String

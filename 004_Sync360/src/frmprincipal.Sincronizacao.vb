@@ -78,7 +78,7 @@ Partial Public Class frmprincipal
         WindowState = FormWindowState.Normal
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub btMinimizar_Click(sender As Object, e As EventArgs) Handles btMinimizar.Click
         ntyBandeja.Visible = True
         ntyBandeja.BalloonTipText = "Inicializando..."
         ShowInTaskbar = True
@@ -127,7 +127,7 @@ Partial Public Class frmprincipal
     ''' finish.
     ''' </summary>
     Private Sub bgw_sync_DoWork(sender As Object, e As DoWorkEventArgs) Handles bgw_sync.DoWork
-        Dim command4 As String
+        Dim vArquivoFiliais As String
         pausa_executa_funcoes = True
 
         ' Atualizar ícone durante a importação
@@ -135,9 +135,9 @@ Partial Public Class frmprincipal
         Task.Delay(1000).Wait()
         Try
             ' Dir returns an empty string when no .txt file matches.
-            command4 = Dir(Path.Combine(varDiretorioArquivos_filiais, "*.txt"))
+            vArquivoFiliais = Dir(Path.Combine(varDiretorioArquivos_filiais, "*.txt"))
 
-            If command4 <> "" Then 'REALIZAR IMPORTAÇÃO SOMENTE SE EXISTIREM ARQUIVOS DE IMPORTAÇÃO NO DIRETÓRIO
+            If vArquivoFiliais <> "" Then 'REALIZAR IMPORTAÇÃO SOMENTE SE EXISTIREM ARQUIVOS DE IMPORTAÇÃO NO DIRETÓRIO
                 UpdateTrayIcon(3) ' Índice do ícone de baixando dados
                 Call LerTXTMensagem_Filiais(varDiretorioArquivos_filiais)
                 Task.Delay(1000).Wait()
@@ -226,7 +226,7 @@ Partial Public Class frmprincipal
         Dim vIniTXT As Integer
         Dim link As String
 
-        Dim vListaImei As String
+        Dim vListaValores As String
         Dim mens_sql As String
         Dim diratual As String = ""
         Try
@@ -245,7 +245,7 @@ Partial Public Class frmprincipal
             For i = 0 To files.Length - 1
                 file = files.GetValue(i)
                 mens_sql = "script, terminal,filial_cnpj,idloja,dt_hora,status,execucao,codun,nomeun,vendaun"
-                vListaImei = ""
+                vListaValores = ""
                 Dim agora As DateTime = DateTime.Now
                 Dim formatoDesejado As String = "yyyy-MM-dd HH:mm:ss"
                 Dim date_time As String = agora.ToString(formatoDesejado)
@@ -317,7 +317,7 @@ Partial Public Class frmprincipal
                             vendaUnNova = "--"
                             precoNovo = "0.00"
                         End If
-                        vListaImei = vListaImei & "('" & EscaparTextoSql(Script) &
+                        vListaValores = vListaValores & "('" & EscaparTextoSql(Script) &
                             "', '" & EscaparTextoSql(varTerminal) &
                             "', '" & EscaparTextoSql(link) &
                             "', '" & EscaparTextoSql(varIdLoja) &
@@ -331,16 +331,16 @@ Partial Public Class frmprincipal
                         ' Tuples are joined with commas, and the last one ends the statement with
                         ' a semicolon, forming one multi-row INSERT per file.
                         If reader.EndOfStream Then
-                            vListaImei = vListaImei & ";"
+                            vListaValores = vListaValores & ";"
                         Else
-                            vListaImei = vListaImei & ","
+                            vListaValores = vListaValores & ","
                         End If
                     End While
                 End Using
 
                 var_sql = var_sql & "INSERT INTO `sincronizacao_filiais_pdvcontrol` (" &
                     mens_sql & ") " &
-                    "VALUES " & vListaImei
+                    "VALUES " & vListaValores
 
 
                 System.Threading.Thread.Sleep(3000)
@@ -370,7 +370,7 @@ Partial Public Class frmprincipal
     Private Function LerTXTMensagem_ItensVendidos(ByVal Path As String) As Integer
 
         Dim mens_sql As String
-        Dim vListaImei As String
+        Dim vListaValores As String
         Try
             var_sql = ""
             Dim folder As New DirectoryInfo(Path)
@@ -393,7 +393,7 @@ Partial Public Class frmprincipal
                             ' Each row needs at least 15 fields. Fields 0-11 come first, then the
                             ' four store values, then fields 12-14 for id_cliente, delivery and
                             ' contador. cancelado is always 'NÃO'.
-                            vListaImei = vListaImei & "('" & currentRow(0).ToString & "', '" &
+                            vListaValores = vListaValores & "('" & currentRow(0).ToString & "', '" &
                             currentRow(1).ToString & "', '" &
                             currentRow(2).ToString & "', '" &
                             currentRow(3).ToString & "', '" &
@@ -414,15 +414,15 @@ Partial Public Class frmprincipal
                             currentRow(14).ToString & "', 'NÃO')"
 
                             If objReader.EndOfData Then
-                                vListaImei = vListaImei & ";"
+                                vListaValores = vListaValores & ";"
                             Else
-                                vListaImei = vListaImei & ","
+                                vListaValores = vListaValores & ","
                             End If
                         Loop
 
 
                         'INSERIR VENDA
-                        var_sql = var_sql & "INSERT INTO `itens_vendidos` ( " & mens_sql & ")VALUES" & vListaImei & ""
+                        var_sql = var_sql & "INSERT INTO `itens_vendidos` ( " & mens_sql & ")VALUES" & vListaValores & ""
 
                         GravarMensagemAPI(var_sql, file.ToString)
                         Exit Function
@@ -444,7 +444,7 @@ Partial Public Class frmprincipal
     Private Function LerTXTMensagem_Totalizadores(ByVal Path As String) As Integer
 
         Dim mens_sql As String
-        Dim vListaImei As String
+        Dim vListaValores As String
         Try
             var_sql = ""
             Dim folder As New DirectoryInfo(Path)
@@ -455,7 +455,7 @@ Partial Public Class frmprincipal
             For i = 0 To files.Length - 1
                 file = files.GetValue(i)
                 var_sql = ""
-                vListaImei = ""
+                vListaValores = ""
                 mens_sql = "idvenda, formapg, valor, data, hora, operador, terminal, indPagNF, Troco, venda_web,id_pdv, id_loja_cnpj, id_razao_loja, id_nome_loja_auxiliar, id_cliente, delivery"
                 Using objReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(file.ToString, System.Text.Encoding.UTF8)
                     With objReader
@@ -468,7 +468,7 @@ Partial Public Class frmprincipal
                             Next
                             ' Each row needs at least 12 fields. Field 11 goes to id_cliente and
                             ' field 10 to delivery, which is the reverse of their file order.
-                            vListaImei = vListaImei & "('" & currentRow(0).ToString & "', '" &
+                            vListaValores = vListaValores & "('" & currentRow(0).ToString & "', '" &
                             currentRow(1).ToString & "', '" &
                             currentRow(2).ToString & "', '" &
                             currentRow(3).ToString & "', '" &
@@ -486,15 +486,15 @@ Partial Public Class frmprincipal
                             currentRow(10).ToString & "')"
 
                             If objReader.EndOfData Then
-                                vListaImei = vListaImei & ";"
+                                vListaValores = vListaValores & ";"
                             Else
-                                vListaImei = vListaImei & ","
+                                vListaValores = vListaValores & ","
                             End If
                         Loop
 
 
                         'INSERIR VENDA
-                        var_sql = var_sql & "INSERT INTO `totalizadores` ( " & mens_sql & ")VALUES" & vListaImei & ""
+                        var_sql = var_sql & "INSERT INTO `totalizadores` ( " & mens_sql & ")VALUES" & vListaValores & ""
 
                         GravarMensagemAPI(var_sql, file.ToString)
 
