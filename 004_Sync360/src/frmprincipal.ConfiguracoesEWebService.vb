@@ -44,7 +44,7 @@ Partial Public Class frmprincipal
 
         varServidorBancoDados = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_local", "CaminhoServidor", "localhost")
         varNomeBancoDados = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_local", "NomeBancoMYSQL", "SelvarixDB")
-        varSenhaBancoDados = DescriptografarTexto(LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_local", "SenhaMYSQL", CriptografarTexto("Protegid@", "125")), "125")
+        varSenhaBancoDados = DescriptografarTexto(LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_local", "SenhaMYSQL", CriptografarTexto("Protegid@", 125)), 125)
         varUsuarioBancoDados = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_local", "NomeUSUARIO", "selvarix")
         varPortaBancoDados = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_local", "PortaDB", "3306")
         varEndPoint = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_local", "EndPoint", "http://www.servidor-sync.example")
@@ -58,7 +58,7 @@ Partial Public Class frmprincipal
 
         varServidorBancoDadosExt = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_Ext", "CaminhoServidorExt", "localhost")
         varNomeBancoDadosExt = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_Ext", "NomeBancoMYSQLExt", "SelvarixDB")
-        varSenhaBancoDadosExt = DescriptografarTexto(LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_Ext", "SenhaMYSQLExt", CriptografarTexto("Protegid@", "125")), "125")
+        varSenhaBancoDadosExt = DescriptografarTexto(LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_Ext", "SenhaMYSQLExt", CriptografarTexto("Protegid@", 125)), 125)
         varUsuarioBancoDadosExt = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_Ext", "NomeUSUARIOExt", "selvarix")
         varPortaBancoDadosExt = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_Ext", "PortaDBExt", "3306")
         varEndPointExt = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_Ext", "EndPointExt", "http://www.servidor-sync.example")
@@ -71,7 +71,7 @@ Partial Public Class frmprincipal
 
         varServidorBancoDados_filiais = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_filiais", "CaminhoServidor_filiais", "localhost")
         varNomeBancoDados_filiais = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_filiais", "NomeBancoMYSQL_filiais", "SelvarixDB")
-        varSenhaBancoDados_filiais = DescriptografarTexto(LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_filiais", "SenhaMYSQL_filiais", CriptografarTexto("Protegid@", "125")), "125")
+        varSenhaBancoDados_filiais = DescriptografarTexto(LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_filiais", "SenhaMYSQL_filiais", CriptografarTexto("Protegid@", 125)), 125)
         varUsuarioBancoDados_filiais = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_filiais", "NomeUSUARIO_filiais", "selvarix")
         varPortaBancoDados_filiais = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_filiais", "PortaDB_filiais", "3306")
         varEndPoint_filiais = LeArquivoINI(Application.StartupPath & "\sync360.ini", "Dados_MYSQL_filiais", "EndPoint_filiais", "http://www.servidor-sync.example")

@@ -17,9 +17,9 @@ Partial Public Class frmprincipal
         ' does not remove it.
         lsU_MYSQL_senha = txtsenhamysql.Text
         ' The INI holds the value returned by CriptografarTexto, not the typed password. All three
-        ' passwords use the same "125" argument, so anything that reads these keys has to reverse
+        ' passwords use the same 125 argument, so anything that reads these keys has to reverse
         ' them with that same argument.
-        lsU_MYSQL_senha = CriptografarTexto(lsU_MYSQL_senha, "125")
+        lsU_MYSQL_senha = CriptografarTexto(lsU_MYSQL_senha, 125)
 
         'arquivo local MYSQL
         '---------------------------------------------------------------------------------------
@@ -30,141 +30,97 @@ Partial Public Class frmprincipal
             Exit Sub
         End If
 
-        Dim teste1 = WritePrivateProfileString("Dados_MYSQL_local", "NomeBancoMYSQL", txtnomebancomysql.Text,
-                                           Application.StartupPath & "\sync360.ini")
-        If teste1 Then
-        End If
-
-        Dim teste2 = WritePrivateProfileString("Dados_MYSQL_local", "SenhaMYSQL", lsU_MYSQL_senha,
+        WritePrivateProfileString("Dados_MYSQL_local", "NomeBancoMYSQL", txtnomebancomysql.Text,
                                            Application.StartupPath & "\sync360.ini")
 
-        Dim teste3 = WritePrivateProfileString("Dados_MYSQL_local", "NomeUSUARIO", txtusermysql.Text,
+        WritePrivateProfileString("Dados_MYSQL_local", "SenhaMYSQL", lsU_MYSQL_senha,
                                            Application.StartupPath & "\sync360.ini")
-        If teste3 Then
-        End If
 
-        Dim teste4 = WritePrivateProfileString("Dados_MYSQL_local", "PortaDB", txtPorta.Text,
+        WritePrivateProfileString("Dados_MYSQL_local", "NomeUSUARIO", txtusermysql.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste4 Then
-        End If
 
-        Dim teste5 = WritePrivateProfileString("Dados_MYSQL_local", "EndPoint", txtendpoint.Text,
+        WritePrivateProfileString("Dados_MYSQL_local", "PortaDB", txtPorta.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste5 Then
-        End If
+
+        WritePrivateProfileString("Dados_MYSQL_local", "EndPoint", txtendpoint.Text,
+                                           Application.StartupPath & "\sync360.ini")
 
         '----------------------------------------------------------------------------------------
 
         lsU_MYSQL_senhaExt = txtsenhamysqlExt.Text
         ' Encrypted up front so the remote and branch sections below can write the finished values
         ' directly.
-        lsU_MYSQL_senhaExt = CriptografarTexto(lsU_MYSQL_senhaExt, "125")
+        lsU_MYSQL_senhaExt = CriptografarTexto(lsU_MYSQL_senhaExt, 125)
 
         lsU_MYSQL_senha_filiais = txtsenhamysql_filiais.Text
-        lsU_MYSQL_senha_filiais = CriptografarTexto(lsU_MYSQL_senha_filiais, "125")
+        lsU_MYSQL_senha_filiais = CriptografarTexto(lsU_MYSQL_senha_filiais, 125)
 
         'arquivo remoto MYSQL 
         '---------------------------------------------------------------------------------------
-        Dim teste11 = WritePrivateProfileString("Dados_MYSQL_Ext", "CaminhoServidorExt", txtendmysqlExt.Text,
-                                           Application.StartupPath & "\sync360.ini")
-        If teste11 Then
-        End If
-
-        Dim teste12 = WritePrivateProfileString("Dados_MYSQL_Ext", "NomeBancoMYSQLExt", txtnomebancomysqlExt.Text,
-                                           Application.StartupPath & "\sync360.ini")
-        If teste12 Then
-        End If
-
-        Dim teste22 = WritePrivateProfileString("Dados_MYSQL_Ext", "SenhaMYSQLExt", lsU_MYSQL_senhaExt,
+        WritePrivateProfileString("Dados_MYSQL_Ext", "CaminhoServidorExt", txtendmysqlExt.Text,
                                            Application.StartupPath & "\sync360.ini")
 
-        Dim teste32 = WritePrivateProfileString("Dados_MYSQL_Ext", "NomeUSUARIOExt", txtusermysqlExt.Text,
+        WritePrivateProfileString("Dados_MYSQL_Ext", "NomeBancoMYSQLExt", txtnomebancomysqlExt.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste32 Then
-        End If
 
-        Dim teste42 = WritePrivateProfileString("Dados_MYSQL_Ext", "PortaDBExt", txtPortaExt.Text,
+        WritePrivateProfileString("Dados_MYSQL_Ext", "SenhaMYSQLExt", lsU_MYSQL_senhaExt,
                                            Application.StartupPath & "\sync360.ini")
-        If teste42 Then
-        End If
 
-        Dim teste52 = WritePrivateProfileString("Dados_MYSQL_Ext", "EndPointExt", txtendpointExt.Text,
+        WritePrivateProfileString("Dados_MYSQL_Ext", "NomeUSUARIOExt", txtusermysqlExt.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste52 Then
-        End If
+
+        WritePrivateProfileString("Dados_MYSQL_Ext", "PortaDBExt", txtPortaExt.Text,
+                                           Application.StartupPath & "\sync360.ini")
+
+        WritePrivateProfileString("Dados_MYSQL_Ext", "EndPointExt", txtendpointExt.Text,
+                                           Application.StartupPath & "\sync360.ini")
 
         '----------------------------------------------------------------------------------------
 
 
-        Dim teste60 = WritePrivateProfileString("Dados Loja", "CNPJ", txtcnpj.Text,
+        WritePrivateProfileString("Dados Loja", "CNPJ", txtcnpj.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste60 Then
-        End If
 
-        Dim teste61 = WritePrivateProfileString("Dados Loja", "Razao Social", txtrazao.Text,
+        WritePrivateProfileString("Dados Loja", "Razao Social", txtrazao.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste61 Then
-        End If
 
-        Dim teste62 = WritePrivateProfileString("Dados Loja", "Apelido Loja", txtapelidoloja.Text,
+        WritePrivateProfileString("Dados Loja", "Apelido Loja", txtapelidoloja.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste62 Then
-        End If
 
-        Dim teste63 = WritePrivateProfileString("Dados Loja", "Id PDV", txtidpdv.Text,
+        WritePrivateProfileString("Dados Loja", "Id PDV", txtidpdv.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste63 Then
-        End If
 
-        Dim teste64 = WritePrivateProfileString("Dados Loja", "Id Loja", txtidloja.Text,
+        WritePrivateProfileString("Dados Loja", "Id Loja", txtidloja.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste64 Then
-        End If
 
-        Dim teste64_1 = WritePrivateProfileString("Dados Loja", "Pasta Vendas", txtDiretorioArquivosEnvio.Text,
+        WritePrivateProfileString("Dados Loja", "Pasta Vendas", txtDiretorioArquivosEnvio.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste64_1 Then
-        End If
 
-        Dim teste65 = WritePrivateProfileString("Dados_MYSQL_filiais", "CaminhoServidor_filiais", txtendmysql_filiais.Text,
+        WritePrivateProfileString("Dados_MYSQL_filiais", "CaminhoServidor_filiais", txtendmysql_filiais.Text,
                                           Application.StartupPath & "\sync360.ini")
-        If teste65 Then
-        End If
 
-        Dim teste66 = WritePrivateProfileString("Dados_MYSQL_filiais", "NomeBancoMYSQL_filiais", txtnomebancomysql_filiais.Text,
-                                           Application.StartupPath & "\sync360.ini")
-        If teste66 Then
-        End If
-
-        Dim teste67 = WritePrivateProfileString("Dados_MYSQL_filiais", "SenhaMYSQL_filiais", lsU_MYSQL_senha_filiais,
+        WritePrivateProfileString("Dados_MYSQL_filiais", "NomeBancoMYSQL_filiais", txtnomebancomysql_filiais.Text,
                                            Application.StartupPath & "\sync360.ini")
 
-        Dim teste68 = WritePrivateProfileString("Dados_MYSQL_filiais", "NomeUSUARIO_filiais", txtusermysql_filiais.Text,
+        WritePrivateProfileString("Dados_MYSQL_filiais", "SenhaMYSQL_filiais", lsU_MYSQL_senha_filiais,
                                            Application.StartupPath & "\sync360.ini")
-        If teste68 Then
-        End If
 
-        Dim teste42_1 = WritePrivateProfileString("Dados_MYSQL_filiais", "PortaDB_filiais", txtPorta_filiais.Text,
+        WritePrivateProfileString("Dados_MYSQL_filiais", "NomeUSUARIO_filiais", txtusermysql_filiais.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste42_1 Then
-        End If
 
-        Dim teste5_1 = WritePrivateProfileString("Dados_MYSQL_filiais", "EndPoint_filiais", txtendpoint_filiais.Text,
+        WritePrivateProfileString("Dados_MYSQL_filiais", "PortaDB_filiais", txtPorta_filiais.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste5_1 Then
-        End If
+
+        WritePrivateProfileString("Dados_MYSQL_filiais", "EndPoint_filiais", txtendpoint_filiais.Text,
+                                           Application.StartupPath & "\sync360.ini")
 
         ' This key goes into the "Dados Loja" section even though it follows the branch block. INI
         ' lookups go by section and key, so the order of writes has no effect.
-        Dim teste64_2 = WritePrivateProfileString("Dados Loja", "Pasta Sincronizacao filiais", txtDiretorioArquivosEnvio_filiais.Text,
+        WritePrivateProfileString("Dados Loja", "Pasta Sincronizacao filiais", txtDiretorioArquivosEnvio_filiais.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste64_2 Then
-        End If
 
-        Dim teste64_3 = WritePrivateProfileString("Dados Loja", "Pasta Sincronizacao importar SelvaRix", txtDiretorioArquivosImportarSelvaRix.Text,
+        WritePrivateProfileString("Dados Loja", "Pasta Sincronizacao importar SelvaRix", txtDiretorioArquivosImportarSelvaRix.Text,
                                            Application.StartupPath & "\sync360.ini")
-        If teste64_3 Then
-        End If
 
         ntyBandeja.Visible = True
         ntyBandeja.BalloonTipText = "Inicializando..."
