@@ -44,7 +44,7 @@ Public Class AtualizadorWebTestes
                      MyProject.Forms.frmSenha.cmdEntrar.PerformClick()
                  End Sub)
         Assert.True(Esperar(Function() MyProject.Forms.frmPrincipal.Visible AndAlso MyProject.Forms.frmPrincipal.Enabled AndAlso Not MyProject.Forms.frmSenha.Visible))
-        Assert.NotEqual(0, Valor(Function() MyProject.Forms.frmPrincipal.ListBox1.Items.Count))
+        Assert.NotEqual(0, Valor(Function() MyProject.Forms.frmPrincipal.lstArquivos.Items.Count))
     End Sub
 
     <Fact>
@@ -53,7 +53,7 @@ Public Class AtualizadorWebTestes
         Dim frm = Valor(Function() MyProject.Forms.frmPrincipal)
         Dim listar = Function(botao As RadioButton) Valor(Function()
                                                               botao.PerformClick()
-                                                              Return String.Join(",", frm.ListBox1.Items.Cast(Of String)().OrderBy(Function(s) s)) & "|" & frm.lblCount.Text
+                                                              Return String.Join(",", frm.lstArquivos.Items.Cast(Of String)().OrderBy(Function(s) s)) & "|" & frm.lblCount.Text
                                                           End Function)
         Assert.Equal("instalador.exe|1 Arquivo encontrado", listar(frm.rbInstaladores))
         Assert.Equal("driver.zip,grande.iso|2 Arquivos encontrados", listar(frm.rbwindows))
@@ -79,13 +79,13 @@ Public Class AtualizadorWebTestes
         If IO.File.Exists(destino & "driver.zip") Then IO.File.Delete(destino & "driver.zip")
         Executar(Sub()
                      frm.rbwindows.PerformClick()
-                     frm.ListBox1.ClearSelected()
+                     frm.lstArquivos.ClearSelected()
                      frm.cmdBaixar.PerformClick()
                  End Sub)
         Assert.Equal("Download", Valor(Function() frm.cmdBaixar.Text))
 
         Executar(Sub()
-                     frm.ListBox1.SelectedItem = "driver.zip"
+                     frm.lstArquivos.SelectedItem = "driver.zip"
                      frm.cmdBaixar.PerformClick()
                  End Sub)
         Assert.True(Esperar(Function() frm.cmdBaixar.Text = "Download" AndAlso frm.pgProgresso.Value = 100))
@@ -95,7 +95,7 @@ Public Class AtualizadorWebTestes
         LimparMensagens()
         CancelarNoPrimeiroProgresso(frm.lblProgresso, frm.cmdBaixar)
         Executar(Sub()
-                     frm.ListBox1.SelectedItem = "grande.iso"
+                     frm.lstArquivos.SelectedItem = "grande.iso"
                      frm.cmdBaixar.PerformClick()
                  End Sub)
         Assert.True(EsperarMensagem("Download Cancelado!"))

@@ -41,7 +41,7 @@ Public Class UteisFTPTestes
     <Fact>
     Public Sub U2_AberturaListaAPastaUteis()
         Abrir()
-        Dim itens = Valor(Function() MyProject.Forms.frmPrincipal.ListBox1.Items.Cast(Of String)().ToList())
+        Dim itens = Valor(Function() MyProject.Forms.frmPrincipal.lstArquivos.Items.Cast(Of String)().ToList())
         Assert.Contains("teamviewer.exe", itens)
         Assert.Contains("grande.iso", itens)
         Assert.Equal(itens.Count & " Arquivos encontrados", Valor(Function() MyProject.Forms.frmPrincipal.lblCount.Text))
@@ -54,13 +54,13 @@ Public Class UteisFTPTestes
         Dim destino As String = Downloads
         If IO.File.Exists(destino & "teamviewer.exe") Then IO.File.Delete(destino & "teamviewer.exe")
         Executar(Sub()
-                     frm.ListBox1.ClearSelected()
+                     frm.lstArquivos.ClearSelected()
                      frm.cmdBaixar.PerformClick()
                  End Sub)
         Assert.Equal("Copiar Arquivo", Valor(Function() frm.cmdBaixar.Text))
 
         Executar(Sub()
-                     frm.ListBox1.SelectedItem = "teamviewer.exe"
+                     frm.lstArquivos.SelectedItem = "teamviewer.exe"
                      frm.cmdBaixar.PerformClick()
                  End Sub)
         Assert.True(Esperar(Function() frm.pgProgresso.Value = 100 AndAlso frm.cmdBaixar.Text = "Copiar Arquivo"))
@@ -75,7 +75,7 @@ Public Class UteisFTPTestes
         LimparMensagens()
         CancelarNoPrimeiroProgresso(frm.lblProgresso, frm.cmdBaixar)
         Executar(Sub()
-                     frm.ListBox1.SelectedItem = "grande.iso"
+                     frm.lstArquivos.SelectedItem = "grande.iso"
                      frm.cmdBaixar.PerformClick()
                  End Sub)
         Assert.True(EsperarMensagem("Download Cancelado!"))
@@ -85,7 +85,7 @@ Public Class UteisFTPTestes
         IO.File.Delete(IO.Path.Combine(Dados, "ftp", "Web/XD_Uteis/Uteis/removido.txt"))
         LimparMensagens()
         Executar(Sub()
-                     frm.ListBox1.SelectedItem = "removido.txt"
+                     frm.lstArquivos.SelectedItem = "removido.txt"
                      frm.cmdBaixar.PerformClick()
                  End Sub)
         Assert.True(EsperarMensagem("404"))

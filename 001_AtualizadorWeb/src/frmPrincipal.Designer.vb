@@ -24,7 +24,7 @@ Partial Class frmPrincipal
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPrincipal))
         Me.pgProgresso = New System.Windows.Forms.ProgressBar()
-        Me.ListBox1 = New System.Windows.Forms.ListBox()
+        Me.lstArquivos = New System.Windows.Forms.ListBox()
         Me.cmdBaixar = New System.Windows.Forms.Button()
         Me.cmdSair = New System.Windows.Forms.Button()
         Me.lblCount = New System.Windows.Forms.Label()
@@ -46,14 +46,14 @@ Partial Class frmPrincipal
         Me.pgProgresso.Name = "pgProgresso"
         Me.pgProgresso.Size = New System.Drawing.Size(711, 23)
         Me.pgProgresso.TabIndex = 10
-        'ListBox1
-        Me.ListBox1.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ListBox1.FormattingEnabled = True
-        Me.ListBox1.ItemHeight = 19
-        Me.ListBox1.Location = New System.Drawing.Point(5, 131)
-        Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(711, 308)
-        Me.ListBox1.TabIndex = 9
+        'lstArquivos
+        Me.lstArquivos.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lstArquivos.FormattingEnabled = True
+        Me.lstArquivos.ItemHeight = 19
+        Me.lstArquivos.Location = New System.Drawing.Point(5, 131)
+        Me.lstArquivos.Name = "lstArquivos"
+        Me.lstArquivos.Size = New System.Drawing.Size(711, 308)
+        Me.lstArquivos.TabIndex = 9
         'cmdBaixar
         Me.cmdBaixar.BackColor = System.Drawing.SystemColors.Highlight
         Me.cmdBaixar.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -188,7 +188,7 @@ Partial Class frmPrincipal
         Me.Controls.Add(Me.cmdSair)
         Me.Controls.Add(Me.cmdBaixar)
         Me.Controls.Add(Me.pgProgresso)
-        Me.Controls.Add(Me.ListBox1)
+        Me.Controls.Add(Me.lstArquivos)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
@@ -205,7 +205,7 @@ Partial Class frmPrincipal
 
     End Sub
     Friend WithEvents pgProgresso As System.Windows.Forms.ProgressBar
-    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents lstArquivos As System.Windows.Forms.ListBox
     Friend WithEvents cmdBaixar As System.Windows.Forms.Button
     Friend WithEvents cmdSair As System.Windows.Forms.Button
     Friend WithEvents lblCount As System.Windows.Forms.Label

@@ -40,7 +40,7 @@ Public Class frmPrincipal
                     lblCount.Text = i & " Arquivos encontrados"
                 End If
                 lblCount.Refresh()
-                ListBox1.Items.Add(curfile)
+                lstArquivos.Items.Add(curfile)
                 files.Add(curfile)
                 curfile = reader.ReadLine()
 
@@ -61,7 +61,7 @@ Public Class frmPrincipal
         End
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmPrincipal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         AtivaEventos()
         rbAutomacao.PerformClick()
         frmSenha.ShowDialog()
@@ -117,10 +117,10 @@ Public Class frmPrincipal
             cmdBaixar.Refresh()
 
         Else
-            If ListBox1.SelectedItem Is Nothing Then
+            If lstArquivos.SelectedItem Is Nothing Then
                 Exit Sub
             End If
-            curItem = ListBox1.SelectedItem.ToString()
+            curItem = lstArquivos.SelectedItem.ToString()
 
             cmdBaixar.Text = "Cancelar Download"
             If Not My.Computer.FileSystem.DirectoryExists("c:\SelvaRix\Downloads\") Then
@@ -135,20 +135,20 @@ Public Class frmPrincipal
 
     Private Sub rbInstaladores_CheckedChanged(sender As Object, e As EventArgs) Handles rbInstaladores.CheckedChanged
         pastaftp = "/Arquivos_Uteis/SelvaRix/"
-        ListBox1.Items.Clear()
+        lstArquivos.Items.Clear()
         GetFileList("ftp://ftp.selvarix.example", "usuario_ftp", "FTP_PASSWORD", "/Web/" & pastaftp & "/")
 
     End Sub
 
     Private Sub rbAutomacao_CheckedChanged(sender As Object, e As EventArgs) Handles rbAutomacao.CheckedChanged
         pastaftp = "/Arquivos_Uteis/Automacao_comercial/"
-        ListBox1.Items.Clear()
+        lstArquivos.Items.Clear()
         GetFileList("ftp://ftp.selvarix.example", "usuario_ftp", "FTP_PASSWORD", "/Web/" & pastaftp & "/")
     End Sub
 
     Private Sub rbwindows_CheckedChanged(sender As Object, e As EventArgs) Handles rbwindows.CheckedChanged
         pastaftp = "/Arquivos_Uteis/Windows/"
-        ListBox1.Items.Clear()
+        lstArquivos.Items.Clear()
         GetFileList("ftp://ftp.selvarix.example", "usuario_ftp", "FTP_PASSWORD", "/Web/" & pastaftp & "/")
     End Sub
 End Class

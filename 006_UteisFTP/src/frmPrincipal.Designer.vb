@@ -24,7 +24,7 @@ Partial Class frmPrincipal
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPrincipal))
         Me.pgProgresso = New System.Windows.Forms.ProgressBar()
-        Me.ListBox1 = New System.Windows.Forms.ListBox()
+        Me.lstArquivos = New System.Windows.Forms.ListBox()
         Me.cmdBaixar = New System.Windows.Forms.Button()
         Me.cmdSair = New System.Windows.Forms.Button()
         Me.lblCount = New System.Windows.Forms.Label()
@@ -47,15 +47,15 @@ Partial Class frmPrincipal
         Me.pgProgresso.Size = New System.Drawing.Size(324, 23)
         Me.pgProgresso.TabIndex = 10
         '
-        'ListBox1
+        'lstArquivos
         '
-        Me.ListBox1.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ListBox1.FormattingEnabled = True
-        Me.ListBox1.ItemHeight = 19
-        Me.ListBox1.Location = New System.Drawing.Point(26, 23)
-        Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(324, 327)
-        Me.ListBox1.TabIndex = 9
+        Me.lstArquivos.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lstArquivos.FormattingEnabled = True
+        Me.lstArquivos.ItemHeight = 19
+        Me.lstArquivos.Location = New System.Drawing.Point(26, 23)
+        Me.lstArquivos.Name = "lstArquivos"
+        Me.lstArquivos.Size = New System.Drawing.Size(324, 327)
+        Me.lstArquivos.TabIndex = 9
         '
         'cmdBaixar
         '
@@ -174,7 +174,7 @@ Partial Class frmPrincipal
         Me.Controls.Add(Me.cmdSair)
         Me.Controls.Add(Me.cmdBaixar)
         Me.Controls.Add(Me.pgProgresso)
-        Me.Controls.Add(Me.ListBox1)
+        Me.Controls.Add(Me.lstArquivos)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
@@ -189,7 +189,7 @@ Partial Class frmPrincipal
 
     End Sub
     Friend WithEvents pgProgresso As System.Windows.Forms.ProgressBar
-    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents lstArquivos As System.Windows.Forms.ListBox
     Friend WithEvents cmdBaixar As System.Windows.Forms.Button
     Friend WithEvents cmdSair As System.Windows.Forms.Button
     Friend WithEvents lblCount As System.Windows.Forms.Label

@@ -34,7 +34,7 @@ Public Class frmPrincipal
                     Me.lblCount.Text = contador & " Arquivos encontrados"
                 End If
                 lblCount.Refresh()
-                Me.ListBox1.Items.Add(line)
+                Me.lstArquivos.Items.Add(line)
                 files.Add(line)
                 line = _IO.ReadLine
             Loop
@@ -57,10 +57,10 @@ Public Class frmPrincipal
     Private Sub cmdSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSair.Click
         End
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         AtivaEventos()
         pastaftp = "Uteis"
-        Me.ListBox1.Items.Clear()
+        Me.lstArquivos.Items.Clear()
         GetFileList("ftp://ftp.downloads.example", "usuario_ftp", "SENHA_FTP_AQUI", "/Web/XD_Uteis/Uteis/")
     End Sub
 
@@ -109,10 +109,10 @@ Public Class frmPrincipal
             Exit Sub
         End If
 
-        If ListBox1.SelectedItem Is Nothing Then
+        If lstArquivos.SelectedItem Is Nothing Then
             Exit Sub
         End If
-        curItem = ListBox1.SelectedItem.ToString
+        curItem = lstArquivos.SelectedItem.ToString
         If cmdBaixar.Text = "Copiar Arquivo" Then
             cmdBaixar.Text = "Cancelar Download"
         Else

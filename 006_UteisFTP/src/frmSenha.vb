@@ -1,5 +1,5 @@
 Public Class frmSenha
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSair.Click
+    Private Sub cmdSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSair.Click
         End
     End Sub
 
