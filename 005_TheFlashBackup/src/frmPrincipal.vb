@@ -41,10 +41,8 @@ Public Class frmprincipal
 
         EmailDestino = "suporte@backupsuporte.example"
 
-        Dim aSubject = "Suporte Técnico para o cliente" & sEmpresa
-
         Dim aEmailDe = "suporte@backupsuporte.example"
-        Dim aEmail2 = "<SENHA_SMTP>"
+        Dim aSenhaEmail = "<SENHA_SMTP>"
         Dim aEmailPara As String = EmailDestino
         Dim aSMTP = "smtp.backupsuporte.example"
 
@@ -54,8 +52,6 @@ Public Class frmprincipal
             strAssunto = "Email Vazio"
         End If
 
-        Dim sAssunto As String = strAssunto
-        Dim sMensagem As String = strMensagem
         Dim oEmail As New MailMessage
         oEmail.From = New MailAddress("<" & aEmailDe & ">")
         oEmail.To.Add("<" & aEmailPara & ">")
@@ -67,7 +63,7 @@ Public Class frmprincipal
         oEmail.SubjectEncoding = System.Text.Encoding.GetEncoding("ISO-8859-1")
         oEmail.BodyEncoding = System.Text.Encoding.GetEncoding("ISO-8859-1")
         Dim oSmtp As New SmtpClient(aSMTP, 587)
-        oSmtp.Credentials = New System.Net.NetworkCredential(aEmailDe, aEmail2)
+        oSmtp.Credentials = New System.Net.NetworkCredential(aEmailDe, aSenhaEmail)
         oSmtp.Host = aSMTP
         oSmtp.Port = 587
         oSmtp.EnableSsl = True
@@ -97,7 +93,7 @@ Public Class frmprincipal
             ' Read all arguments
             For index = 0 To args.Length - 1
 
-                Dim arg As String = args(index).ToString()
+                Dim arg As String = args(index)
                 ' Mid is 1-based, so the value starts at position 4, just after the
                 ' three-character prefix. Both the prefix test and the stored value use the
                 ' lowercased argument. For example, "-C=D:\Bkp\A.zip" stores "d:\bkp\a.zip".
@@ -121,21 +117,15 @@ Public Class frmprincipal
     ''' </summary>
     Private Sub EnviarFTP(ByVal sZipOrigem As String, ByVal sUserFTP As String, ByVal sSenhaFTP As String, ByVal sFtpEnd As String, ByVal sZipDestino As String)
 
-        Dim sArquivoOrigem As String
         Dim sArquivoDestino As String
-        Dim sUsuario As String
-        Dim sSenha As String
 
-        sArquivoOrigem = sZipOrigem
         sArquivoDestino = sFtpEnd & "/" & sZipDestino
-        sUsuario = sUserFTP
-        sSenha = sSenhaFTP
 
         Try
             ' The upload shows a progress dialog and uses a 100 s timeout.
-            My.Computer.Network.UploadFile(sArquivoOrigem, sArquivoDestino, sUsuario, sSenha, True, 100000)
+            My.Computer.Network.UploadFile(sZipOrigem, sArquivoDestino, sUserFTP, sSenhaFTP, True, 100000)
 
-            Dim DataHora As Date = DateTime.Now.ToString
+            Dim DataHora As Date = DateTime.Now
             ' Runs only after the upload returns without error. The date uses the current
             ' culture's short date format.
             WritePrivateProfileString("DadosBackup", "UltimoBackup", FormatDateTime(DataHora, DateFormat.ShortDate), Application.StartupPath & "\EnvioFTP\LogBackup.ini")
