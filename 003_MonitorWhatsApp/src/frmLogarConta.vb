@@ -16,11 +16,8 @@ Public Class frmLogarConta
     Public Sub ApiEnviaWhatsApp(ByVal mensagem As String, ByVal id As String, var_endpoint As String, Optional ByVal instancia As String = "")
 
 
-        Dim dados_string As String = mensagem
-
         Dim encoding As New System.Text.UTF8Encoding()
-        Dim bytes As Byte() = encoding.GetBytes(dados_string)
-        Dim momentoCad As Date = DateTime.Now()
+        Dim bytes As Byte() = encoding.GetBytes(mensagem)
 
         Dim request As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create(var_endpoint)
 
@@ -39,8 +36,6 @@ Public Class frmLogarConta
             End Using
 
             Using response As System.Net.HttpWebResponse = request.GetResponse()
-                Dim reader As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream)
-
                 Esperar(2400)
             End Using
 
@@ -191,8 +186,6 @@ Public Class frmLogarConta
                 Dim conteudo As New System.Net.Http.FormUrlEncodedContent(parametros)
 
                 Using response As System.Net.Http.HttpResponseMessage = Await client.PostAsync(url, conteudo)
-
-                    Dim statusCode As String = response.StatusCode.ToString()
 
                     If response.IsSuccessStatusCode Then
 
