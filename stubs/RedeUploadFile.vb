@@ -1,6 +1,6 @@
 ' Stand-in for My.Computer.Network.UploadFile, compiled into TheFlashBackup: Mono's VB runtime throws
 ' inside its progress dialog when showUI is True, so this member uploads through the same runtime
-' call without the dialog. The call in frmPrincipal.vb stays as written.
+' call without the dialog. The call in frmprincipal.vb stays as written.
 Namespace My
 
     Partial Friend Class MyComputer
